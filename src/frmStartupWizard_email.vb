@@ -268,7 +268,7 @@ Public Class frmStartupWizard_email
             txtEmail.Text = gsWizSuggestedEmail
             txtEmail.ReadOnly = True
         Else
-            sEmail = gSettings.get_setting("SMTPUsername")
+            sEmail = gSettings.setting("SMTPUsername")
             If sEmail.IndexOf("@") > 1 Then
                 txtEmail.Text = sEmail.Trim
                 txtEmail.SelectAll()
@@ -366,19 +366,19 @@ Public Class frmStartupWizard_email
 
             ' The settings are written only after a successful registration, so the stored private
             ' key always belongs to a registered public key.
-            gSettings.set_setting("SenderID", nRc.ToString)
+            gSettings.setting("SenderID") = nRc.ToString
             gSenderId = nRc
-            gSettings.set_setting("EmailAddress", sEmail)
-            gSettings.set_setting("Gender", sGender)
-            gSettings.set_setting("Country", sCountry)
-            gSettings.set_setting("PostalCode", sPostalCode)
-            gSettings.set_setting("PrivateKey", privateKey)
+            gSettings.setting("EmailAddress") = sEmail
+            gSettings.setting("Gender") = sGender
+            gSettings.setting("Country") = sCountry
+            gSettings.setting("PostalCode") = sPostalCode
+            gSettings.setting("PrivateKey") = privateKey
 
             ' The date and time use the current culture's short formats, so the stored text varies
             ' with the machine's locale.
-            gSettings.set_setting("Installation", Now.ToShortDateString & " " & Now.ToShortTimeString)
+            gSettings.setting("Installation") = Now.ToShortDateString & " " & Now.ToShortTimeString
 
-            gSettings.set_setting("EmailName", txtEmailName.Text.Trim)
+            gSettings.setting("EmailName") = txtEmailName.Text.Trim
 
             ' Settings are persisted before the closing step is shown, so the registration is kept
             ' even if that step fails or is cancelled.

@@ -15,7 +15,7 @@ Public Class frmWizardServices
         'Check to see which option was selected and go to the appropriate form.
         '  we need to find out the SMTP servers
 
-        gSettings.set_setting("NonSendingMode", "n")    'default to sending mode
+        gSettings.setting("NonSendingMode") = "n"    'default to sending mode
 
         If rdoAOL.Checked = True Then
 
@@ -54,8 +54,8 @@ Public Class frmWizardServices
 
             'We are going to turn on the NonSendingMode (or webmail mode)
 
-            gSettings.set_setting("NonSendingMode", "y")    'turn 'inspect only' mode
-            gSettings.set_setting("SelfCopy", "")           'there is no self copy needed in this mode.
+            gSettings.setting("NonSendingMode") = "y"    'turn 'inspect only' mode
+            gSettings.setting("SelfCopy") = ""           'there is no self copy needed in this mode.
             ' Both settings are stored before the email dialog is shown.
             gSettings.UpdateSettings()
 
