@@ -20,7 +20,7 @@ Module Globals
     Friend msCacheFilename As String
     Friend msTypeAheadFilename As String
     Private mabKey() As Byte
-    Private mnTypeAheadSize As Integer
+    Friend mnTypeAheadSize As Integer
     Friend msTempFolder As String
 
     Friend gIdleMonitor As DetectIdle
@@ -94,6 +94,8 @@ Module Globals
                 End Try
             End If
         End If
+
+        Return gbWizardComplete
     End Function
 
     Friend Sub RunWizard()

@@ -165,7 +165,7 @@ Class cSettings
                 ' Attempt setting decryption
                 Try
                     OldNew(msFilename)
-                    UpdateSettings()
+                    If mDict("Password") = passphrase Then UpdateSettings()
                 Catch
                 End Try
             End Try

@@ -502,6 +502,8 @@ Class encrypteMailFile
 
             End Try
 
+        Catch exSig As EmExceptionSignatureViolated
+            Throw
         Catch ex As Exception
             Throw New ExceptionDorteFenMailFile("Exception in ReadSegment in encrypted::File", msFilename)
         End Try

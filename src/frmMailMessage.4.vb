@@ -356,8 +356,6 @@ Partial Public Class frmMailMessage
                 MsgBox("A general error occurred while sending email:" & ex.Message, MsgBoxStyle.Critical)
             Finally
                 tsStatus.Text = ""
-                ' Runs for every recipient, whether or not the send succeeded.
-                Me.FileNew()
             End Try
         End If
     End Sub

@@ -1,0 +1,11 @@
+''' <summary>
+''' Help > About: the program's name and version.
+''' </summary>
+Public Class frmAbout
+
+    Private Sub frmAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        lblName.Text = "encrypted::Mail"
+        lblVersion.Text = "Version " & Application.ProductVersion
+    End Sub
+
+End Class

@@ -1,0 +1,10 @@
+''' <summary>
+''' Help > Index: the help page shipped beside the program.
+''' </summary>
+Public Class frmHelpBrowser
+
+    Private Sub frmHelpBrowser_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        browser.Navigate(System.IO.Path.Combine(Application.StartupPath, "help.htm"))
+    End Sub
+
+End Class
