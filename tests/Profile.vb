@@ -1,0 +1,48 @@
+Imports System.Security.Cryptography
+Imports System.Xml.Linq
+
+''' <summary>
+''' A fresh user profile for each test: no settings, no caches, the program's globals as at a
+''' new start.
+''' </summary>
+Module Profile
+
+    Function SettingsFile() As String
+        Return Application.LocalUserAppDataPath & "\settings.ini"
+    End Function
+
+    Sub Reset()
+        ' Mono reads the program's settings from the config of the entry assembly, which a test
+        ' run lacks: take the key service's address from the tests' copy of app.config.
+        Dim config As XDocument = XDocument.Load(GetType(Profile).Assembly.Location & ".config")
+        My.MySettings.Default("encryptedMail_com_obvoro_www_Service") = config.Descendants("value").First().Value
+        For Each f As String In {SettingsFile(), Application.LocalUserAppDataPath & "\PublicKeys.cache", Application.LocalUserAppDataPath & "\TypeAhead.cache"}
+            If File.Exists(f) Then File.Delete(f)
+        Next
+        gSettings = Nothing
+        gSenderId = 0
+        gbWizardComplete = False
+        gbPasswordRequired = False
+        gsWizSuggestedEmail = ""
+        gdictPublicKeys.Clear()
+        gscEmailAddresses.Clear()
+    End Sub
+
+    ''' <summary>Settings as the wizard leaves them, saved under the pass phrase.</summary>
+    Sub Configure(ByVal passPhrase As String, ByVal email As String)
+        Reset()
+        InitializeApplication()
+        Dim rsa As New RSACryptoServiceProvider()
+        Dim www As New com.obvoro.www.Service()
+        Dim msg As String = ""
+        gSenderId = www.AddKeyEx(email, rsa.ToXmlString(False), "F", "840", "12345", msg)
+        gSettings.setting("Password") = passPhrase
+        gSettings.SetPassword(passPhrase)
+        gSettings.setting("PrivateKey") = rsa.ToXmlString(True)
+        gSettings.setting("SenderID") = gSenderId.ToString()
+        gSettings.setting("EmailAddress") = email
+        gSettings.setting("EmailName") = "Test User"
+        gSettings.UpdateSettings()
+    End Sub
+
+End Module
