@@ -121,8 +121,9 @@ Class cSettings
         msFilename = Filename
         mabKey = sha.ComputeHash(Encoding.Unicode.GetBytes(passphrase))
         If System.IO.File.Exists(msFilename) Then
+            Dim fs As FileStream = Nothing
             Try
-                Dim fs As New FileStream(msFilename, FileMode.Open, System.IO.FileAccess.Read)
+                fs = New FileStream(msFilename, FileMode.Open, System.IO.FileAccess.Read)
                 Dim rm As New RijndaelManaged()
                 Dim cs As CryptoStream
 
@@ -162,6 +163,8 @@ Class cSettings
                 cs.Close()
                 fs.Close()
             Catch
+                ' The file stays closed for the fallback and for a later UpdateSettings.
+                If fs IsNot Nothing Then fs.Close()
                 ' Attempt setting decryption
                 Try
                     OldNew(msFilename)

@@ -28,6 +28,22 @@ Module Profile
         gscEmailAddresses.Clear()
     End Sub
 
+    Function NewAddress(ByVal name As String) As String
+        Return name & Guid.NewGuid().ToString("N").Substring(0, 8) & "@example.com"
+    End Function
+
+    ''' <summary>Tools > Export Private Keys, as the user fills it in.</summary>
+    Sub ExportKeys(ByVal phrase As String, ByVal keyFile As String, ParamArray answers() As Action(Of Form))
+        Dim f As New frmExportPrivateKey()
+        f.Show()
+        f.txtPassPhrase.Text = phrase
+        f.txtFilename.Text = keyFile
+        Dim d As New Dialogs(If(answers.Length > 0, answers, {Message()}))
+        f.btnExport.PerformClick()
+        d.Done()
+        f.Dispose()
+    End Sub
+
     ''' <summary>Settings as the wizard leaves them, saved under the pass phrase.</summary>
     Sub Configure(ByVal passPhrase As String, ByVal email As String)
         Reset()
@@ -42,6 +58,9 @@ Module Profile
         gSettings.setting("SenderID") = gSenderId.ToString()
         gSettings.setting("EmailAddress") = email
         gSettings.setting("EmailName") = "Test User"
+        gSettings.setting("SMTPServer") = "127.0.0.1"
+        gSettings.setting("SMTPPort") = "2525"
+        gSettings.setting("SMTPSSL") = "N"
         gSettings.UpdateSettings()
     End Sub
 

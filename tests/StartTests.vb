@@ -3,7 +3,7 @@ Public Class StartTests
     <Fact>
     Sub UnlockAsksAgainAfterEmptyAndWrongPhraseAndLeavesSettingsAsTheyWere()
         Ui.Run(Sub()
-                   Configure("right phrase", "unlock" & Guid.NewGuid().ToString("N") & "@example.com")
+                   Configure("right phrase", NewAddress("unlock"))
                    Dim before() As Byte = File.ReadAllBytes(SettingsFile())
                    gSettings = Nothing
                    Dim d As New Dialogs(
@@ -12,6 +12,7 @@ Public Class StartTests
                                                        f.btnStart.PerformClick()
                                                        f.txtPassPhrase.Text = "wrong phrase"
                                                        f.btnStart.PerformClick()
+                                                       Assert.Equal(before, File.ReadAllBytes(SettingsFile()))
                                                        f.txtPassPhrase.Text = "right phrase"
                                                        f.btnStart.PerformClick()
                                                    End Sub),
@@ -19,9 +20,151 @@ Public Class StartTests
                    Assert.True(InitializeApplication())
                    d.Done()
                    Assert.Equal("right phrase", gSettings.setting("Password"))
-                   Assert.Equal(before, File.ReadAllBytes(SettingsFile()))
                    Assert.Equal({"You must provide your Encrypted Mail pass phrase.", "The pass phrase you entered is invalid.  Please try again."}, d.Messages)
                End Sub)
+    End Sub
+
+    ' The first steps of the wizard: the notice, then the pass phrase with its rules.
+    Private Function WizardUpToServices(ByVal phrase As String) As Action(Of Form)()
+        Return {Dialog(Of frmPreWizard)(Sub(f)
+                                            f.chkAgree.Checked = True
+                                            f.btnNext.PerformClick()
+                                        End Sub),
+                Dialog(Of frmStartupWizard)(Sub(f)
+                                                f.txtPassPhrase.Text = "short"
+                                                f.txtConfirmation.Text = "short"
+                                                f.btnNext.PerformClick()
+                                                f.txtPassPhrase.Text = phrase
+                                                f.txtConfirmation.Text = phrase & "x"
+                                                f.btnNext.PerformClick()
+                                                f.txtConfirmation.Text = phrase
+                                                f.btnNext.PerformClick()
+                                            End Sub),
+                Message(), Message()}
+    End Function
+
+    <Fact>
+    Sub FirstRunWizardRegistersANewKeyAndSavesTheSettingsUnderThePassPhrase()
+        Ui.Run(Sub()
+                   Reset()
+                   Dim address As String = NewAddress("wizard")
+                   Dim steps As New List(Of Action(Of Form))(WizardUpToServices("wizard phrase"))
+                   steps.Add(Dialog(Of frmWizardServices)(Sub(f)
+                                                              f.rdoOther.Checked = True
+                                                              f.btnNext.PerformClick()
+                                                          End Sub))
+                   steps.Add(Dialog(Of frmStartupSMTPWizard)(Sub(f)
+                                                                 f.txtSTMPServer.Text = "127.0.0.1"
+                                                                 f.txtSTMPPort.Text = "2525"
+                                                                 f.btnNext.PerformClick()
+                                                             End Sub))
+                   steps.Add(Dialog(Of frmStartupWizard_email)(Sub(f)
+                                                                   f.txtEmail.Text = address
+                                                                   f.rdoFemale.Checked = True
+                                                                   f.cboCountry.SelectedIndex = 0
+                                                                   f.txtPostalCode.Text = "12345"
+                                                                   f.txtEmailName.Text = "Wizard User"
+                                                                   f.btnNext.PerformClick()
+                                                               End Sub))
+                   steps.Add(Dialog(Of frmStartupWizardThankyou)(Sub(f) f.cmdFinish.PerformClick()))
+                   Dim d As New Dialogs(steps.ToArray())
+
+                   InitializeApplication()
+                   Dim completed As Boolean = ConfigureApplication()
+                   d.Done()
+                   Assert.True(completed)
+                   Assert.Equal(2, d.Messages.Count)
+                   Assert.StartsWith("Please retype", d.Messages(1))
+
+                   Dim saved As New cSettings(SettingsFile(), "wizard phrase")
+                   Dim record() As String = Split(New com.obvoro.www.Service().GetKeyByEmail(address), vbTab)
+                   Assert.Equal(record(0), saved.setting("SenderID"))
+                   Assert.Equal("127.0.0.1", saved.setting("SMTPServer"))
+                   Assert.Equal("N", saved.setting("SMTPSSL"))
+                   ' The key registered is the public half of the private key kept.
+                   Dim rsa As New Security.Cryptography.RSACryptoServiceProvider()
+                   rsa.FromXmlString(saved.setting("PrivateKey"))
+                   Assert.Equal(rsa.ToXmlString(False), record(2))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub WizardClosedBeforeTheEndLeavesNoSettings()
+        Ui.Run(Sub()
+                   Reset()
+                   Dim d As New Dialogs(
+                       Dialog(Of frmPreWizard)(Sub(f)
+                                                   f.chkAgree.Checked = True
+                                                   f.btnNext.PerformClick()
+                                               End Sub),
+                       Dialog(Of frmStartupWizard)(Sub(f)
+                                                       f.txtPassPhrase.Text = "closed phrase"
+                                                       f.txtConfirmation.Text = "closed phrase"
+                                                       f.btnNext.PerformClick()
+                                                       Assert.True(File.Exists(SettingsFile()))
+                                                       f.Close()
+                                                   End Sub),
+                       Dialog(Of frmWizardServices)(Sub(f) f.btnPrevious.PerformClick()))
+                   InitializeApplication()
+                   Assert.False(ConfigureApplication())
+                   d.Done()
+                   Assert.False(File.Exists(SettingsFile()))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub InstallerRollsBackWhenTheWizardIsCancelled()
+        Ui.Run(Sub()
+                   Reset()
+                   Dim d As New Dialogs(Dialog(Of frmPreWizard)(Sub(f) f.Close()))
+                   Assert.False(New Installer().SetupConfigure())
+                   d.Done()
+                   Assert.False(File.Exists(SettingsFile()))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub ImportRestoresExportedSettingsOnlyForTheirPassPhrase()
+        Dim address As String = NewAddress("import")
+        Dim keyFile As String = Path.GetTempFileName()
+        Dim exported() As Byte = Nothing
+        ' The wizard's Import with the key file; each run on a thread of its own.
+        Dim import = Sub(phrase As String, answer As Action(Of Form))
+                         Ui.Run(Sub()
+                                    Reset()
+                                    Dim d As New Dialogs(
+                                        Dialog(Of frmPreWizard)(Sub(f)
+                                                                    f.chkAgree.Checked = True
+                                                                    f.btnNext.PerformClick()
+                                                                End Sub),
+                                        Dialog(Of frmStartupWizard)(Sub(f)
+                                                                        f.txtPassPhrase.Text = phrase
+                                                                        f.txtConfirmation.Text = phrase
+                                                                        f.btnImport.PerformClick()
+                                                                        f.Close()
+                                                                    End Sub),
+                                        CommonDialog(keyFile), answer)
+                                    InitializeApplication()
+                                    ConfigureApplication()
+                                    d.Done()
+                                End Sub)
+                     End Sub
+        Ui.Run(Sub()
+                   Configure("export phrase", address)
+                   ExportKeys("export phrase", keyFile)
+                   exported = File.ReadAllBytes(keyFile)
+               End Sub)
+
+        import("wrong phrase", Message())
+        Assert.Equal(exported, File.ReadAllBytes(keyFile))
+        Assert.False(gbWizardComplete)
+
+        import("export phrase", Message(DialogResult.No))
+        Assert.True(gbWizardComplete)
+        Dim saved As New cSettings(SettingsFile(), "export phrase")
+        Assert.Equal(address, saved.setting("EmailAddress"))
+        Assert.Equal(gSenderId.ToString(), saved.setting("SenderID"))
+        File.Delete(keyFile)
     End Sub
 
 End Class

@@ -1,3 +1,4 @@
+Imports System.Linq
 Imports System.Reflection
 Imports System.Runtime.ExceptionServices
 
@@ -16,11 +17,16 @@ Module Ui
                                               body()
                                           Catch ex As Exception
                                               failure = ex
+                                          Finally
+                                              ' No window outlives its test.
+                                              For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                                                  f.Dispose()
+                                              Next
                                           End Try
                                       End Sub)
         t.SetApartmentState(Threading.ApartmentState.STA)
         t.Start()
-        t.Join()
+        If Not t.Join(TimeSpan.FromSeconds(120)) Then Throw New TimeoutException("The test did not end in two minutes.")
         If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -33,6 +39,19 @@ Module Ui
                        Throw New Exception("Expected " & GetType(T).Name & ", saw " & seen)
                    End If
                    answer(CType(f, T))
+               End Sub
+    End Function
+
+    ''' <summary>A handler for the next file or folder dialog: the file name is typed (a folder
+    ''' is the one the caller preset) and the dialog's Open, Save or OK button pressed.</summary>
+    Function CommonDialog(Optional ByVal fileName As String = Nothing) As Action(Of Form)
+        Return Sub(f As Form)
+                   Assert.Contains("CommonDialog", f.GetType().FullName)
+                   Dim controls As List(Of Control) = f.Controls.Cast(Of Control)().ToList()
+                   If fileName IsNot Nothing Then
+                       controls.OfType(Of ComboBox)().First(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown).Text = fileName
+                   End If
+                   controls.OfType(Of Button)().First(Function(b) {"Open", "Save", "OK"}.Contains(b.Text)).PerformClick()
                End Sub
     End Function
 
