@@ -19,6 +19,8 @@ Module Profile
         For Each f As String In {SettingsFile(), Application.LocalUserAppDataPath & "\PublicKeys.cache", Application.LocalUserAppDataPath & "\TypeAhead.cache"}
             If File.Exists(f) Then File.Delete(f)
         Next
+        ' The pass-phrase dialog's default instance belongs to the thread of the test that made it.
+        My.MyProject.Forms.dlgAppPassPhrase = Nothing
         gSettings = Nothing
         gSenderId = 0
         gbWizardComplete = False

@@ -167,4 +167,63 @@ Public Class StartTests
         File.Delete(keyFile)
     End Sub
 
+    <Fact>
+    Sub StartUnlocksAsksForDemographicsOpensAMessageAndEndsFromTheTray()
+        Ui.Run(Sub()
+                   Configure("start phrase", NewAddress("start"))
+                   gSettings = Nothing
+                   Dim opened As frmMailMessage = Nothing
+                   Dim tray As New Timer With {.Interval = 100}
+                   AddHandler tray.Tick, Sub()
+                                             opened = Application.OpenForms.OfType(Of frmMailMessage)().FirstOrDefault()
+                                             If opened IsNot Nothing Then
+                                                 tray.Stop()
+                                                 gfrmHidden.mnuExit.PerformClick()
+                                             End If
+                                         End Sub
+                   tray.Start()
+                   Dim d As New Dialogs(
+                       Dialog(Of dlgAppPassPhrase)(Sub(f)
+                                                       f.txtPassPhrase.Text = "start phrase"
+                                                       f.btnStart.PerformClick()
+                                                   End Sub),
+                       Dialog(Of frmStartupWizard_Demogr)(Sub(f) f.Close()))
+                   StartUp.Main(New String() {})
+                   d.Done()
+                   Assert.NotNull(opened)
+                   Assert.NotNull(gIdleMonitor)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub DemographicsNeedEveryFieldAndSetTheAdvertisingFlagOnceSent()
+        Ui.Run(Sub()
+                   Configure("demographics phrase", NewAddress("demographics"))
+                   Dim fill = Sub(f As frmStartupWizard_Demogr)
+                                  f.cboMaritalStatus.SelectedIndex = 1
+                                  f.cboAgeRange.SelectedIndex = 0
+                                  f.cboIncomeLevel.SelectedIndex = 2
+                                  f.cboProfession.SelectedIndex = 3
+                                  f.btnSend.PerformClick()
+                              End Sub
+                   Dim service As String = My.MySettings.Default.encryptedMail_com_obvoro_www_Service
+                   My.MySettings.Default("encryptedMail_com_obvoro_www_Service") = "http://127.0.0.1:9/keymanager/service.asmx"
+                   Dim d As New Dialogs(Dialog(Of frmStartupWizard_Demogr)(Sub(f)
+                                                                               f.btnSend.PerformClick()
+                                                                               fill(f)
+                                                                           End Sub),
+                                        Message(), Message())
+                   Assert.Equal(DialogResult.OK, New frmStartupWizard_Demogr().ShowDialog())
+                   d.Done()
+                   Assert.Equal({"You must specify your marital status to continue.", "We were unable to transmit your demographics. You will be asked again later.  Thanks!"}, d.Messages)
+                   Assert.Equal("", gSettings.setting("AdvertisingFlag"))
+
+                   My.MySettings.Default("encryptedMail_com_obvoro_www_Service") = service
+                   d = New Dialogs(Dialog(Of frmStartupWizard_Demogr)(fill))
+                   Call New frmStartupWizard_Demogr().ShowDialog()
+                   d.Done()
+                   Assert.Equal("2", gSettings.setting("AdvertisingFlag"))
+               End Sub)
+    End Sub
+
 End Class

@@ -5,28 +5,52 @@ Imports System.Runtime.ExceptionServices
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
 ''' <summary>
-''' Runs a test body as the program runs: on a thread of its own with its own message queue, so
-''' one test's Application.Exit does not end the next test's dialogs.
+''' Runs the test bodies as the program runs: all on one thread with a message queue, as Mono's
+''' windows post some messages (Application.Exit's quit) to the thread that made the first one.
 ''' </summary>
 Module Ui
 
+    Private ReadOnly mWork As New Concurrent.BlockingCollection(Of Action)
+    ' Every modal window a test saw. Mono's finalizer of a window left undisposed fails when its
+    ' owner is gone, and ends the process, so each is disposed when its test ends.
+    Friend ReadOnly Seen As New List(Of Form)
+    Private mThread As Threading.Thread
+
     Sub Run(ByVal body As Action)
+        If mThread Is Nothing Then
+            mThread = New Threading.Thread(Sub()
+                                               For Each work As Action In mWork.GetConsumingEnumerable()
+                                                   work()
+                                               Next
+                                           End Sub)
+            mThread.IsBackground = True
+            mThread.SetApartmentState(Threading.ApartmentState.STA)
+            mThread.Start()
+        End If
+
         Dim failure As Exception = Nothing
-        Dim t As New Threading.Thread(Sub()
-                                          Try
-                                              body()
-                                          Catch ex As Exception
-                                              failure = ex
-                                          Finally
-                                              ' No window outlives its test.
-                                              For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                                  f.Dispose()
-                                              Next
-                                          End Try
-                                      End Sub)
-        t.SetApartmentState(Threading.ApartmentState.STA)
-        t.Start()
-        If Not t.Join(TimeSpan.FromSeconds(120)) Then Throw New TimeoutException("The test did not end in two minutes.")
+        Dim finished As New Threading.ManualResetEvent(False)
+        mWork.Add(Sub()
+                      Try
+                          body()
+                      Catch ex As Exception
+                          failure = ex
+                      Finally
+                          ' No window outlives its test.
+                          Seen.AddRange(Application.OpenForms.Cast(Of Form)())
+                          Seen.Reverse()
+                          For Each f As Form In Seen
+                              Try
+                                  f.Dispose()
+                              Catch
+                              End Try
+                              GC.SuppressFinalize(f)
+                          Next
+                          Seen.Clear()
+                          finished.Set()
+                      End Try
+                  End Sub)
+        If Not finished.WaitOne(TimeSpan.FromSeconds(120)) Then Throw New TimeoutException("The test did not end in two minutes.")
         If failure IsNot Nothing Then ExceptionDispatchInfo.Capture(failure).Throw()
     End Sub
 
@@ -98,6 +122,7 @@ Class Dialogs
         For Each f As Form In New List(Of Form)(Application.OpenForms.Cast(Of Form)())
             If f.Modal AndAlso f.Visible AndAlso Not mSeen.Contains(f) Then
                 mSeen.Add(f)
+                Seen.Add(f)
                 Dim text As String = MessageText(f)
                 If text IsNot Nothing Then Messages.Add(text)
                 If mHandlers.Count = 0 Then
