@@ -491,7 +491,7 @@ Class encrypteMailFile
             fd.Read(signature, 0, dataSigLen)
             Try
 
-                If rsaSender.VerifyHash(hashCodeCipher, "SHA1", signature) Then
+                If rsaSender.VerifyHash(hashCodeCipher, CryptoConfig.MapNameToOID("SHA1"), signature) Then
                     Return bytData
                 Else
                     Throw New EmExceptionSignatureViolated
@@ -517,7 +517,7 @@ Class encrypteMailFile
 
         Dim hashCodeCalc As New SHA1Managed
         hashCode = hashCodeCalc.ComputeHash(b)
-        bytesData = (rsaPrivate.SignHash(hashCode, "SHA1"))
+        bytesData = (rsaPrivate.SignHash(hashCode, CryptoConfig.MapNameToOID("SHA1")))
 
         bytes = BitConverter.GetBytes(b.Length)
         fd.Write(bytes, 0, 4)

@@ -174,7 +174,7 @@ Partial Public Class frmMailMessage
                 name = address.Substring(0, lbrac).Trim
                 addr = address.Substring(lbrac + 1).Replace("]", "").Trim
                 If Not htIncludedAddresses.ContainsKey(name.ToLower) Then
-                    addressCollection.Push(New System.Net.Mail.MailAddress(name, addr))
+                    addressCollection.Push(New System.Net.Mail.MailAddress(addr, name))
                 End If
             Else
                 addr = address.Trim
@@ -380,7 +380,7 @@ Partial Public Class frmMailMessage
                 name = address.Substring(0, lbrac).Trim
                 addr = address.Substring(lbrac + 1).Replace("]", "").Trim
                 If Not htIncludedAddresses.ContainsKey(name.ToLower) Then
-                    addressCollection.Add(New System.Net.Mail.MailAddress(name, addr))
+                    addressCollection.Add(New System.Net.Mail.MailAddress(addr, name))
                 End If
             Else
                 addr = address.Trim

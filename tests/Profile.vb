@@ -66,4 +66,66 @@ Module Profile
         gSettings.UpdateSettings()
     End Sub
 
+    ''' <summary>Switches to a profile saved earlier, as an unlock of its settings does.</summary>
+    Sub UseProfile(ByVal settings() As Byte, ByVal phrase As String)
+        Reset()
+        File.WriteAllBytes(SettingsFile(), settings)
+        gSettings = New cSettings(SettingsFile(), phrase)
+        gSenderId = CInt(gSettings.setting("SenderID"))
+    End Sub
+
+    Function TempFile(ByVal name As String, ByVal text As String) As String
+        Dim folder As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N"))
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, name), text)
+        Return Path.Combine(folder, name)
+    End Function
+
+    ''' <summary>A new message window, as New Message opens it.</summary>
+    Function Compose(ByVal addresses As String, ByVal subject As String, ByVal text As String, Optional ByVal phrase As String = "") As frmMailMessage
+        Dim frm As New frmMailMessage()
+        frm.NewMessage()
+        frm.Show()
+        frm.txtTo.Text = addresses
+        frm.txtSubject.Text = subject
+        frm.txtMessage.Text = text
+        frm.txtPassPhrase.Text = phrase
+        Return frm
+    End Function
+
+    ''' <summary>The mails the SMTP server received for the address.</summary>
+    Function MailsTo(ByVal address As String) As List(Of String)
+        Dim maildir As String = Environment.GetEnvironmentVariable("SMTP_MAILDIR")
+        Return Directory.GetFiles(Path.Combine(maildir, "new")).Select(Function(f) File.ReadAllText(f)).
+            Where(Function(mail) mail.Split(CChar(vbLf)).Any(Function(line) line.StartsWith("To:") AndAlso line.Contains(address))).ToList()
+    End Function
+
+    ''' <summary>The .em file attached to the one mail sent to the address, saved as the recipient
+    ''' saves it.</summary>
+    Function ReceivedFile(ByVal address As String) As String
+        Dim lines() As String = MailsTo(address).Single().Replace(vbCr, "").Split(CChar(vbLf))
+        Dim start As Integer = Array.FindIndex(lines, Function(line) line.StartsWith("content-disposition: attachment", StringComparison.OrdinalIgnoreCase))
+        start = Array.IndexOf(lines, "", start) + 1
+        Dim base64 As String = String.Concat(lines.Skip(start).TakeWhile(Function(line) line.Length > 0 AndAlso Not line.StartsWith("--")))
+        Dim em As String = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString("N") & ".em")
+        File.WriteAllBytes(em, Convert.FromBase64String(base64))
+        Return em
+    End Function
+
+    ''' <summary>Opens a received file as the program does, answering the pass-phrase prompt.</summary>
+    Function Open(ByVal em As String, ByVal phrase As String, ParamArray answers() As Action(Of Form)) As frmMailMessage
+        Dim frm As New frmMailMessage()
+        Dim steps As New List(Of Action(Of Form)) From {
+            Dialog(Of dlgGetPassphrase)(Sub(f)
+                                            f.txtPhrase.Text = phrase
+                                            f.btnOK.PerformClick()
+                                        End Sub)}
+        steps.AddRange(answers)
+        Dim d As New Dialogs(steps.ToArray())
+        frm.OpenEmail(em)
+        d.Done()
+        If Not frm.IsDisposed Then frm.Show()
+        Return frm
+    End Function
+
 End Module
