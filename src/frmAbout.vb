@@ -5,7 +5,7 @@ Public Class frmAbout
 
     Private Sub frmAbout_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         lblName.Text = "encrypted::Mail"
-        lblVersion.Text = "Version " & Application.ProductVersion
+        lblVersion.Text = "Version " & GetType(frmAbout).Assembly.GetName().Version.ToString()
     End Sub
 
 End Class

@@ -148,6 +148,8 @@ Module KeyService
     ' An ad in the form the program's emAdvertisement.LoadAd parses: HREF, AXREF, the banner's
     ' SRC and ALT, then a second SRC for the tracking pixel.
     Private Function AdFor(ByVal customerId As String, ByVal userId As String) As String
+        ' Ads are served to registered users only; anyone else gets no ad.
+        If FindKey(Function(fields) fields(0) = userId.Trim()).Length = 0 Then Return ""
         Dim axRef As String = "ad1-" & customerId & "-" & userId
         Return "<a href=""" & msPrefix & "ad/click"" axref=""" & axRef & """><img src=""" & msPrefix & "ad/banner.png"" alt=""encrypted::Mail""></a>" &
                "<img src=""" & msPrefix & "ad/pixel.png?" & axRef & """>"
