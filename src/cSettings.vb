@@ -17,6 +17,11 @@ Class EmailContact
         Me.Name = n
         Me.EmailAddress = e
     End Sub
+
+    ' The "Name [address]" form that the address lists show and the Send code parses.
+    Public Overrides Function ToString() As String
+        Return Name & " [" & EmailAddress & "]"
+    End Function
 End Class
 
 

@@ -6,7 +6,7 @@ Public Class dlgChooseContacts
 
     Private Sub dlgChooseContacts_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         For nCnt As Integer = 0 To gSettings.NumberOfContacts - 1
-            lstContacts.Items.Add(gSettings(nCnt).Name & " [" & gSettings(nCnt).EmailAddress & "]")
+            lstContacts.Items.Add(gSettings(nCnt))
         Next
     End Sub
 

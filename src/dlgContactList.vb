@@ -13,7 +13,7 @@ Public Class dlgContactList
     Private Sub ShowContacts()
         lstContacts.Items.Clear()
         For nCnt As Integer = 0 To gSettings.NumberOfContacts - 1
-            lstContacts.Items.Add(gSettings(nCnt).Name & " [" & gSettings(nCnt).EmailAddress & "]")
+            lstContacts.Items.Add(gSettings(nCnt))
         Next
     End Sub
 
