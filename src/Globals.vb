@@ -103,7 +103,24 @@ Module Globals
 
         gbWizardComplete = False
 
+        ' Under Mono, Application.Exit in a wizard step ends only the innermost step's loop: the
+        ' quit that Exit posts for the others is lost with their closed windows. Once Exit has
+        ' closed every window, each step still waiting gets its quit from a loop with no window.
+        Dim ending As Boolean = False
+        Dim endSteps As EventHandler = Sub()
+                                           If Application.OpenForms.Count > 0 Then Return
+                                           ending = Not ending
+                                           If ending Then
+                                               Application.Run()
+                                           Else
+                                               Application.ExitThread() ' ends the loop with no window
+                                               Application.ExitThread() ' ends the step's loop
+                                           End If
+                                       End Sub
+        AddHandler Application.Idle, endSteps
+
         If frmPre.ShowDialog() <> DialogResult.OK Then
+            RemoveHandler Application.Idle, endSteps
             Return
         Else
             frmPre.Dispose()
@@ -114,6 +131,7 @@ Module Globals
             frm.ShowDialog()
         Finally
             frm.Dispose()
+            RemoveHandler Application.Idle, endSteps
         End Try
     End Sub
 

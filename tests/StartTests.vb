@@ -43,21 +43,27 @@ Public Class StartTests
                 Message(), Message()}
     End Function
 
+    ' Then the manual SMTP set-up, up to the address step.
+    Private Function WizardUpToAddress(ByVal phrase As String) As List(Of Action(Of Form))
+        Dim steps As New List(Of Action(Of Form))(WizardUpToServices(phrase))
+        steps.Add(Dialog(Of frmWizardServices)(Sub(f)
+                                                   f.rdoOther.Checked = True
+                                                   f.btnNext.PerformClick()
+                                               End Sub))
+        steps.Add(Dialog(Of frmStartupSMTPWizard)(Sub(f)
+                                                      f.txtSTMPServer.Text = "127.0.0.1"
+                                                      f.txtSTMPPort.Text = "2525"
+                                                      f.btnNext.PerformClick()
+                                                  End Sub))
+        Return steps
+    End Function
+
     <Fact>
     Sub FirstRunWizardRegistersANewKeyAndSavesTheSettingsUnderThePassPhrase()
         Ui.Run(Sub()
                    Reset()
                    Dim address As String = NewAddress("wizard")
-                   Dim steps As New List(Of Action(Of Form))(WizardUpToServices("wizard phrase"))
-                   steps.Add(Dialog(Of frmWizardServices)(Sub(f)
-                                                              f.rdoOther.Checked = True
-                                                              f.btnNext.PerformClick()
-                                                          End Sub))
-                   steps.Add(Dialog(Of frmStartupSMTPWizard)(Sub(f)
-                                                                 f.txtSTMPServer.Text = "127.0.0.1"
-                                                                 f.txtSTMPPort.Text = "2525"
-                                                                 f.btnNext.PerformClick()
-                                                             End Sub))
+                   Dim steps As List(Of Action(Of Form)) = WizardUpToAddress("wizard phrase")
                    steps.Add(Dialog(Of frmStartupWizard_email)(Sub(f)
                                                                    f.txtEmail.Text = address
                                                                    f.rdoFemale.Checked = True
@@ -89,27 +95,33 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Sub WizardClosedBeforeTheEndLeavesNoSettings()
-        Ui.Run(Sub()
-                   Reset()
-                   Dim d As New Dialogs(
-                       Dialog(Of frmPreWizard)(Sub(f)
-                                                   f.chkAgree.Checked = True
-                                                   f.btnNext.PerformClick()
-                                               End Sub),
-                       Dialog(Of frmStartupWizard)(Sub(f)
-                                                       f.txtPassPhrase.Text = "closed phrase"
-                                                       f.txtConfirmation.Text = "closed phrase"
-                                                       f.btnNext.PerformClick()
-                                                       Assert.True(File.Exists(SettingsFile()))
-                                                       f.Close()
-                                                   End Sub),
-                       Dialog(Of frmWizardServices)(Sub(f) f.btnPrevious.PerformClick()))
-                   InitializeApplication()
-                   Assert.False(ConfigureApplication())
-                   d.Done()
-                   Assert.False(File.Exists(SettingsFile()))
-               End Sub)
+    Sub WizardLeftBeforeTheEndEndsEveryStepAndLeavesNoSettings()
+        ' Closed on the pass-phrase step after going back from the next; cancelled three steps deeper.
+        Dim closed() As Action(Of Form) = {
+            Dialog(Of frmPreWizard)(Sub(f)
+                                        f.chkAgree.Checked = True
+                                        f.btnNext.PerformClick()
+                                    End Sub),
+            Dialog(Of frmStartupWizard)(Sub(f)
+                                            f.txtPassPhrase.Text = "closed phrase"
+                                            f.txtConfirmation.Text = "closed phrase"
+                                            f.btnNext.PerformClick()
+                                            Assert.True(File.Exists(SettingsFile()))
+                                            f.Close()
+                                        End Sub),
+            Dialog(Of frmWizardServices)(Sub(f) f.btnPrevious.PerformClick())}
+        Dim cancelled As List(Of Action(Of Form)) = WizardUpToAddress("cancel phrase")
+        cancelled.Add(Dialog(Of frmStartupWizard_email)(Sub(f) f.Button1.PerformClick()))
+        For Each steps() As Action(Of Form) In {closed, cancelled.ToArray()}
+            Ui.Run(Sub()
+                       Reset()
+                       Dim d As New Dialogs(steps)
+                       InitializeApplication()
+                       Assert.False(ConfigureApplication())
+                       d.Done()
+                       Assert.False(File.Exists(SettingsFile()))
+                   End Sub)
+        Next
     End Sub
 
     <Fact>
