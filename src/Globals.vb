@@ -433,7 +433,7 @@ Module Globals
 
         Dim wtr As New StreamWriter(cs)
         For Each keyRecord As String In gdictPublicKeys.Values
-            wtr.WriteLine(keyRecord & "$$$")
+            wtr.Write(keyRecord & "$$$" & vbNewLine)
         Next
         wtr.Close()
         cs.Close()

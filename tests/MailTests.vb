@@ -62,6 +62,26 @@ Public Class MailTests
     End Sub
 
     <Fact>
+    Sub EveryKeyFetchedForASendLoadsFromTheCacheAfterARestart()
+        Ui.Run(Sub()
+                   Dim bob As String = NewAddress("bob")
+                   Configure("bob's phrase", bob)
+                   Dim carol As String = NewAddress("carol")
+                   Configure("carol's phrase", carol)
+                   Configure("alice's phrase", NewAddress("alice"))
+                   Assert.Empty(Send(Compose(bob & ";" & carol, "Keys", "text")))
+                   For Each restart As Integer In {1, 2}
+                       gdictPublicKeys.Clear()
+                       loadKeyCache("alice's phrase")
+                       Assert.Equal({bob, carol}, gdictPublicKeys.Keys.OrderBy(Function(k) k))
+                       ' One record a key, whatever the number of saves.
+                       Assert.All(gdictPublicKeys, Sub(k) Assert.Equal(k.Key, Split(k.Value, vbTab)(1)))
+                       saveKeyCache()
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub AnAttachmentOverTenMegabytesIsRefused()
         Ui.Run(Sub()
                    Dim bob As String = NewAddress("bob")
