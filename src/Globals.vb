@@ -135,10 +135,20 @@ Module Globals
         End Try
     End Sub
 
+    ' The program's own folder for its settings and caches, as Application.LocalUserAppDataPath
+    ' names it when this program is the one started; under installutil that property would name
+    ' installutil's folder.
+    Friend Function LocalUserAppDataPath() As String
+        Dim program As FileVersionInfo = FileVersionInfo.GetVersionInfo(GetType(Globals).Assembly.Location)
+        Dim folder As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), program.CompanyName, program.ProductName, program.ProductVersion)
+        Directory.CreateDirectory(folder)
+        Return folder
+    End Function
+
     Function needsConfig() As Boolean
         Dim settingsFilename As String
 
-        settingsFilename = Application.LocalUserAppDataPath & "\settings.ini"
+        settingsFilename = LocalUserAppDataPath() & "\settings.ini"
         Return (Not File.Exists(settingsFilename))
     End Function
 
@@ -189,9 +199,9 @@ Module Globals
         Globals.gLockFile = New FileStream(Globals.msTempFolder & "eMlock.dat", FileMode.CreateNew, FileAccess.ReadWrite, FileShare.None, 1, FileOptions.DeleteOnClose)
         Globals.gLockFile.WriteByte(2)
 
-        settingsFilename = Application.LocalUserAppDataPath & "\settings.ini"
-        Globals.msCacheFilename = Application.LocalUserAppDataPath & "\PublicKeys.cache"
-        Globals.msTypeAheadFilename = Application.LocalUserAppDataPath & "\TypeAhead.cache"
+        settingsFilename = LocalUserAppDataPath() & "\settings.ini"
+        Globals.msCacheFilename = LocalUserAppDataPath() & "\PublicKeys.cache"
+        Globals.msTypeAheadFilename = LocalUserAppDataPath() & "\TypeAhead.cache"
 
         If File.Exists(settingsFilename) Then
             If dlgAppPassPhrase.ShowDialog() <> DialogResult.OK Then
@@ -478,7 +488,7 @@ Module Globals
 
     Friend Sub DeleteSetup()
         Dim settingsFilename As String
-        settingsFilename = Application.LocalUserAppDataPath & "\settings.ini"
+        settingsFilename = LocalUserAppDataPath() & "\settings.ini"
         Try
             File.Delete(settingsFilename)
         Catch

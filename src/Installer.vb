@@ -25,6 +25,9 @@ Imports System.Configuration.Install
 
     Protected Overrides Sub OnAfterInstall(ByVal savedState As System.Collections.IDictionary)
         MyBase.OnAfterInstall(savedState)
+        ' installutil's own config is the one in effect: the key service's address is taken from the program's.
+        Dim own As ClientSettingsSection = CType(ConfigurationManager.OpenExeConfiguration(Me.GetType().Assembly.Location).GetSection("applicationSettings/encryptedMail.My.MySettings"), ClientSettingsSection)
+        My.Settings("encryptedMail_com_obvoro_www_Service") = own.Settings.Get("encryptedMail_com_obvoro_www_Service").Value.ValueXml.InnerText
         If Not SetupConfigure() Then
             Rollback(savedState)
         End If

@@ -3,7 +3,7 @@ Imports System.Windows.Forms
 Public Class dlgAppPassPhrase
 
     Private Sub btnStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnStart.Click
-        Dim settingsFile As String = Application.LocalUserAppDataPath & "\settings.ini"
+        Dim settingsFile As String = LocalUserAppDataPath() & "\settings.ini"
 
         Try
             Dim p As String = txtPassPhrase.Text.Trim

@@ -7,8 +7,13 @@ Imports System.Xml.Linq
 ''' </summary>
 Module Profile
 
+    ' The program's own folder, whatever program runs its code (here the test runner).
+    Function DataFile(ByVal name As String) As String
+        Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.LocalApplicationData), "encryptedMail", "encryptedMail", "1.0.0", name)
+    End Function
+
     Function SettingsFile() As String
-        Return Application.LocalUserAppDataPath & "\settings.ini"
+        Return DataFile("settings.ini")
     End Function
 
     Sub Reset()
@@ -16,7 +21,7 @@ Module Profile
         ' run lacks: take the key service's address from the tests' copy of app.config.
         Dim config As XDocument = XDocument.Load(GetType(Profile).Assembly.Location & ".config")
         My.MySettings.Default("encryptedMail_com_obvoro_www_Service") = config.Descendants("value").First().Value
-        For Each f As String In {SettingsFile(), Application.LocalUserAppDataPath & "\PublicKeys.cache", Application.LocalUserAppDataPath & "\TypeAhead.cache"}
+        For Each f As String In {SettingsFile(), DataFile("PublicKeys.cache"), DataFile("TypeAhead.cache")}
             If File.Exists(f) Then File.Delete(f)
         Next
         ' The pass-phrase dialog's default instance belongs to the thread of the test that made it.
