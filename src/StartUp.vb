@@ -11,6 +11,9 @@ Module StartUp
     <STAThread()> _
     Sub Main(ByVal args() As String)
         Application.EnableVisualStyles()
+        ' As Windows Forms does, an exception that leaves an event handler is shown and the user
+        ' goes on or quits; Mono, which counts no user as interactive, would end the program.
+        AddHandler Application.ThreadException, Sub(sender, e) If New ThreadExceptionDialog(e.Exception).ShowDialog() = DialogResult.Abort Then Environment.Exit(0)
 
         If needsConfig() Then
             InitializeApplication()
@@ -32,6 +35,9 @@ Module StartUp
         ' A path on the command line is a received .em file.
         If args.Length > 0 Then
             Dim frm As New frmMailMessage()
+            ' Under Mono, rich text given to the message box before it has its window loses its
+            ' formatting: the window is made first, and shown only once the file is open.
+            Dim messageWindow As IntPtr = frm.txtMessage.Handle
             frm.OpenEmail(args(0))
             If Not frm.IsDisposed Then frm.Show()
         Else

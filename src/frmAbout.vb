@@ -8,4 +8,9 @@ Public Class frmAbout
         lblVersion.Text = "Version " & GetType(frmAbout).Assembly.GetName().Version.ToString()
     End Sub
 
+    ' Help > About shows this window with Show, where setting DialogResult does not close it.
+    Private Sub btnOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOK.Click
+        Me.Close()
+    End Sub
+
 End Class

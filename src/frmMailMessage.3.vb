@@ -523,16 +523,21 @@ Partial Public Class frmMailMessage
         End If
     End Sub
 
+    ' Both formats go on the clipboard in one data object: each Clipboard.SetData replaces it whole.
+    Private Sub CopyToClipboard(ByVal rtf As String, ByVal text As String)
+        Dim data As New DataObject(DataFormats.Rtf, rtf)
+        data.SetData(DataFormats.Text, text)
+        Clipboard.SetDataObject(data)
+    End Sub
+
     Private Sub mnuCopy_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuCopy.Click
         If Me.ActiveControl Is txtMessage Then
             With txtMessage
                 ' With nothing selected, the whole message is copied.
                 If .SelectedText.Length > 0 Then
-                    Clipboard.SetData(DataFormats.Rtf, .SelectedRtf)
-                    Clipboard.SetData(DataFormats.Text, .SelectedText)
+                    CopyToClipboard(.SelectedRtf, .SelectedText)
                 Else
-                    Clipboard.SetData(DataFormats.Rtf, .Rtf)
-                    Clipboard.SetData(DataFormats.Text, .Text)
+                    CopyToClipboard(.Rtf, .Text)
                 End If
             End With
         ElseIf Me.ActiveControl Is txtTo Then
@@ -556,11 +561,9 @@ Partial Public Class frmMailMessage
         If Me.ActiveControl Is txtMessage Then
             With txtMessage
                 If .SelectedText.Length > 0 Then
-                    Clipboard.SetData(DataFormats.Rtf, .SelectedRtf)
-                    Clipboard.SetData(DataFormats.Text, .SelectedText)
+                    CopyToClipboard(.SelectedRtf, .SelectedText)
                 Else
-                    Clipboard.SetData(DataFormats.Rtf, .Rtf)
-                    Clipboard.SetData(DataFormats.Text, .Text)
+                    CopyToClipboard(.Rtf, .Text)
                 End If
                 .SelectedText = ""
             End With

@@ -14,6 +14,8 @@ Public Class HelpAndAdTests
                    Dim about As frmAbout = Application.OpenForms.OfType(Of frmAbout)().Single()
                    Assert.Equal("encrypted::Mail", about.lblName.Text)
                    Assert.Equal("Version " & GetType(frmAbout).Assembly.GetName().Version.ToString(), about.lblVersion.Text)
+                   about.btnOK.PerformClick()
+                   Assert.True(about.IsDisposed)
                End Sub)
     End Sub
 

@@ -123,13 +123,7 @@ Public Class MailTests
     Sub OpenNeedsTheRightPhraseAndAnUnalteredFile()
         Ui.Run(Sub()
                    Dim bob As String = NewAddress("bob")
-                   Configure("bob's phrase", bob)
-                   Dim bobProfile() As Byte = File.ReadAllBytes(SettingsFile())
-                   Configure("alice's phrase", NewAddress("alice"))
-                   Send(Compose(bob, "Signed", "Signed text"))
-                   Dim em As String = ReceivedFile(bob)
-
-                   UseProfile(bobProfile, "bob's phrase")
+                   Dim em As String = AliceToBob(bob, "Signed", "Signed text")
                    Dim wrong As frmMailMessage = Open(em, "wrong phrase", Message())
                    Assert.True(wrong.IsDisposed)
 

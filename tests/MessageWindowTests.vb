@@ -2,19 +2,11 @@ Public Class MessageWindowTests
 
     ' A message from Alice to Bob with two attachments, opened in Bob's profile.
     Private Shared Function ReceivedWithAttachments() As frmMailMessage
-        Dim alice As String = NewAddress("alice")
-        Dim bob As String = NewAddress("bob")
-        Configure("bob's phrase", bob)
-        Dim bobProfile() As Byte = File.ReadAllBytes(SettingsFile())
-        Configure("alice's phrase", alice)
-        Dim frm As frmMailMessage = Compose(bob, "Two files", "See attached")
-        frm.lstAttachments.Items.Add(New emAttachment(TempFile("one.txt", "first file")))
-        frm.lstAttachments.Items.Add(New emAttachment(TempFile("two.txt", "second file")))
-        Dim d As New Dialogs()
-        frm.btnSend.PerformClick()
-        d.Done()
-        Dim em As String = ReceivedFile(bob)
-        UseProfile(bobProfile, "bob's phrase")
+        Dim em As String = AliceToBob(NewAddress("bob"), "Two files", "See attached",
+                                      Sub(frm)
+                                          frm.lstAttachments.Items.Add(New emAttachment(TempFile("one.txt", "first file")))
+                                          frm.lstAttachments.Items.Add(New emAttachment(TempFile("two.txt", "second file")))
+                                      End Sub)
         Return Open(em, "")
     End Function
 
@@ -87,6 +79,22 @@ Public Class MessageWindowTests
                    d.Done()
                    Assert.Equal("", frm.txtTo.Text)
                    Assert.Equal("", frm.txtMessage.Text)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub CopiedTextPastesWithItsFormatting()
+        Ui.Run(Sub()
+                   Configure("alice's phrase", NewAddress("alice"))
+                   Dim frm As frmMailMessage = Compose("", "Copy", "bold words")
+                   frm.ActiveControl = frm.txtMessage
+                   frm.txtMessage.SelectAll()
+                   frm.tsBold.PerformClick()
+                   frm.mnuCopy.PerformClick()
+                   Dim other As frmMailMessage = Compose("", "Paste", "")
+                   other.ActiveControl = other.txtMessage
+                   other.mnuPaste.PerformClick()
+                   Assert.Contains("\b bold words", other.txtMessage.Rtf)
                End Sub)
     End Sub
 

@@ -117,6 +117,22 @@ Module Profile
         Return em
     End Function
 
+    ''' <summary>The .em file of a message that Alice writes to Bob, with what the caller adds,
+    ''' sent and saved as Bob receives it; Bob's profile is then the one in use.</summary>
+    Function AliceToBob(ByVal bob As String, ByVal subject As String, ByVal text As String, Optional ByVal add As Action(Of frmMailMessage) = Nothing) As String
+        Configure("bob's phrase", bob)
+        Dim bobProfile() As Byte = File.ReadAllBytes(SettingsFile())
+        Configure("alice's phrase", NewAddress("alice"))
+        Dim frm As frmMailMessage = Compose(bob, subject, text)
+        If add IsNot Nothing Then add(frm)
+        Dim d As New Dialogs()
+        frm.btnSend.PerformClick()
+        d.Done()
+        Dim em As String = ReceivedFile(bob)
+        UseProfile(bobProfile, "bob's phrase")
+        Return em
+    End Function
+
     ''' <summary>Opens a received file as the program does, answering the pass-phrase prompt.</summary>
     Function Open(ByVal em As String, ByVal phrase As String, ParamArray answers() As Action(Of Form)) As frmMailMessage
         Dim frm As New frmMailMessage()

@@ -185,31 +185,55 @@ Public Class StartTests
         File.Delete(keyFile)
     End Sub
 
+    ' The program's start with its arguments, unlocked with the phrase, up to the first message
+    ' window, whose rich text is returned; then Exit on the tray menu.
+    Private Function StartAndExitFromTheTray(ByVal args() As String, ByVal phrase As String, ByVal ParamArray answers() As Action(Of Form)) As String
+        gSettings = Nothing
+        Dim rtf As String = Nothing
+        Dim tray As New Timer With {.Interval = 100}
+        AddHandler tray.Tick, Sub()
+                                  Dim opened As frmMailMessage = Application.OpenForms.OfType(Of frmMailMessage)().FirstOrDefault()
+                                  If opened IsNot Nothing Then
+                                      tray.Stop()
+                                      rtf = opened.txtMessage.Rtf
+                                      gfrmHidden.mnuExit.PerformClick()
+                                  End If
+                              End Sub
+        tray.Start()
+        Dim steps As New List(Of Action(Of Form)) From {
+            Dialog(Of dlgAppPassPhrase)(Sub(f)
+                                            f.txtPassPhrase.Text = phrase
+                                            f.btnStart.PerformClick()
+                                        End Sub),
+            Dialog(Of frmStartupWizard_Demogr)(Sub(f) f.Close())}
+        steps.AddRange(answers)
+        Dim d As New Dialogs(steps.ToArray())
+        StartUp.Main(args)
+        d.Done()
+        Return rtf
+    End Function
+
     <Fact>
     Sub StartUnlocksAsksForDemographicsOpensAMessageAndEndsFromTheTray()
         Ui.Run(Sub()
                    Configure("start phrase", NewAddress("start"))
-                   gSettings = Nothing
-                   Dim opened As frmMailMessage = Nothing
-                   Dim tray As New Timer With {.Interval = 100}
-                   AddHandler tray.Tick, Sub()
-                                             opened = Application.OpenForms.OfType(Of frmMailMessage)().FirstOrDefault()
-                                             If opened IsNot Nothing Then
-                                                 tray.Stop()
-                                                 gfrmHidden.mnuExit.PerformClick()
-                                             End If
-                                         End Sub
-                   tray.Start()
-                   Dim d As New Dialogs(
-                       Dialog(Of dlgAppPassPhrase)(Sub(f)
-                                                       f.txtPassPhrase.Text = "start phrase"
-                                                       f.btnStart.PerformClick()
-                                                   End Sub),
-                       Dialog(Of frmStartupWizard_Demogr)(Sub(f) f.Close()))
-                   StartUp.Main(New String() {})
-                   d.Done()
-                   Assert.NotNull(opened)
+                   Assert.NotNull(StartAndExitFromTheTray(New String() {}, "start phrase"))
                    Assert.NotNull(gIdleMonitor)
+               End Sub)
+    End Sub
+
+    <Fact>
+    Sub StartWithAReceivedFileShowsItsFormatting()
+        Ui.Run(Sub()
+                   Dim em As String = AliceToBob(NewAddress("bob"), "Formatted", "bold words",
+                                                 Sub(frm)
+                                                     frm.txtMessage.SelectAll()
+                                                     frm.tsBold.PerformClick()
+                                                 End Sub)
+                   Dim rtf As String = StartAndExitFromTheTray({em}, "bob's phrase",
+                                                              Dialog(Of dlgGetPassphrase)(Sub(f) f.btnOK.PerformClick()))
+                   Assert.Contains("bold words", rtf)
+                   Assert.Contains("\b", rtf)
                End Sub)
     End Sub
 
