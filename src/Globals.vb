@@ -199,9 +199,10 @@ Module Globals
         Globals.gLockFile = New FileStream(Globals.msTempFolder & "eMlock.dat", FileMode.CreateNew, FileAccess.ReadWrite, FileShare.None, 1, FileOptions.DeleteOnClose)
         Globals.gLockFile.WriteByte(2)
 
-        settingsFilename = LocalUserAppDataPath() & "\settings.ini"
-        Globals.msCacheFilename = LocalUserAppDataPath() & "\PublicKeys.cache"
-        Globals.msTypeAheadFilename = LocalUserAppDataPath() & "\TypeAhead.cache"
+        Dim dataFolder As String = LocalUserAppDataPath()
+        settingsFilename = dataFolder & "\settings.ini"
+        Globals.msCacheFilename = dataFolder & "\PublicKeys.cache"
+        Globals.msTypeAheadFilename = dataFolder & "\TypeAhead.cache"
 
         If File.Exists(settingsFilename) Then
             If dlgAppPassPhrase.ShowDialog() <> DialogResult.OK Then
