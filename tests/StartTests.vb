@@ -24,12 +24,17 @@ Public Class StartTests
                End Sub)
     End Sub
 
+    ' The wizard's notice, ticked as read and passed.
+    Private Function NoticeRead() As Action(Of Form)
+        Return Dialog(Of frmPreWizard)(Sub(f)
+                                           f.chkAgree.Checked = True
+                                           f.btnNext.PerformClick()
+                                       End Sub)
+    End Function
+
     ' The first steps of the wizard: the notice, then the pass phrase with its rules.
     Private Function WizardUpToServices(ByVal phrase As String) As Action(Of Form)()
-        Return {Dialog(Of frmPreWizard)(Sub(f)
-                                            f.chkAgree.Checked = True
-                                            f.btnNext.PerformClick()
-                                        End Sub),
+        Return {NoticeRead(),
                 Dialog(Of frmStartupWizard)(Sub(f)
                                                 f.txtPassPhrase.Text = "short"
                                                 f.txtConfirmation.Text = "short"
@@ -98,10 +103,7 @@ Public Class StartTests
     Sub WizardLeftBeforeTheEndEndsEveryStepAndLeavesNoSettings()
         ' Closed on the pass-phrase step after going back from the next; cancelled three steps deeper.
         Dim closed() As Action(Of Form) = {
-            Dialog(Of frmPreWizard)(Sub(f)
-                                        f.chkAgree.Checked = True
-                                        f.btnNext.PerformClick()
-                                    End Sub),
+            NoticeRead(),
             Dialog(Of frmStartupWizard)(Sub(f)
                                             f.txtPassPhrase.Text = "closed phrase"
                                             f.txtConfirmation.Text = "closed phrase"
@@ -151,10 +153,7 @@ Public Class StartTests
                          Ui.Run(Sub()
                                     Reset()
                                     Dim d As New Dialogs(
-                                        Dialog(Of frmPreWizard)(Sub(f)
-                                                                    f.chkAgree.Checked = True
-                                                                    f.btnNext.PerformClick()
-                                                                End Sub),
+                                        NoticeRead(),
                                         Dialog(Of frmStartupWizard)(Sub(f)
                                                                         f.txtPassPhrase.Text = phrase
                                                                         f.txtConfirmation.Text = phrase
