@@ -75,15 +75,21 @@ Partial Public Class frmMailMessage
         Dim cc_addresses As New Stack(Of System.Net.Mail.MailAddress)
         Dim bcc_addresses As New Stack(Of System.Net.Mail.MailAddress)
         Cursor = Windows.Forms.Cursors.WaitCursor
-        StackAddresses(to_addresses, txtTo.Text)
-        StackAddresses(cc_addresses, txtCC.Text.Trim)
-        StackAddresses(bcc_addresses, txtBcc.Text.Trim)
+        Try
+            StackAddresses(to_addresses, txtTo.Text)
+            StackAddresses(cc_addresses, txtCC.Text.Trim)
+            StackAddresses(bcc_addresses, txtBcc.Text.Trim)
+        Catch ex As FormatException
+            Cursor = Windows.Forms.Cursors.Default
+            MsgBox("Please check the recipient addresses: " & ex.Message, MsgBoxStyle.Exclamation)
+            Exit Sub
+        End Try
         Dim bHaveNoPubKeyFor As Boolean = False
         Dim strHaveNoPubKeyFor As String = ""
         Dim noPubKeyCount As Integer = 0
         Dim cachedKeys As Integer = 0
-        ' First pass - verify we can find public keys to encrypt against
-        For Each curTo As System.Net.Mail.MailAddress In to_addresses
+        ' First pass - verify we can find public keys to encrypt against, for To, Cc and Bcc alike
+        For Each curTo As System.Net.Mail.MailAddress In to_addresses.Concat(cc_addresses).Concat(bcc_addresses)
             If cachePublicKey(curTo.Address) = False Then
                 If strHaveNoPubKeyFor.Length > 0 Then
                     strHaveNoPubKeyFor &= ","
@@ -102,7 +108,7 @@ Partial Public Class frmMailMessage
         ' The cursor is reset before any prompt, so every early exit below leaves a normal cursor.
         Cursor = Windows.Forms.Cursors.Default
         Dim sMsg As String = ""
-        ' If every To recipient has a key, noPubKeyCount is 0, no prompt appears and sending goes
+        ' If every recipient has a key, noPubKeyCount is 0, no prompt appears and sending goes
         ' ahead without a pass phrase.
         If noPubKeyCount = 1 Then
             If passphrase.Length > 0 Then
@@ -182,7 +188,7 @@ Partial Public Class frmMailMessage
                 If addr.Length > 0 Then
                     If Not htIncludedAddresses.ContainsKey(addr.ToLower) Then
                         ' The MailAddress constructor throws FormatException on a malformed
-                        ' address, and that exception is not caught here.
+                        ' address; btnSend_Click reports it.
                         addressCollection.Push(New System.Net.Mail.MailAddress(addr))
                     End If
                 End If
@@ -341,6 +347,8 @@ Partial Public Class frmMailMessage
                 ' the UI for up to that long per recipient.
                 smtp.Timeout = 700000
                 smtp.Send(mmsg)
+                ' The sent message lets go of the attached file, so it can be deleted.
+                mmsg.Dispose()
                 Try
                     ' The temporary file is removed only after a successful send. On any failure
                     ' it stays in the temp folder.

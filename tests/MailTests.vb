@@ -53,6 +53,20 @@ Public Class MailTests
                    Assert.Contains(erin, messages.Single())
                    Assert.Empty(MailsTo(dave))
 
+                   ' A Cc address is looked up as a To address is.
+                   Dim withCc As frmMailMessage = Compose(gSettings.setting("EmailAddress"), "Cc", "text")
+                   withCc.txtCC.Text = dave
+                   messages = Send(withCc, Message())
+                   Assert.StartsWith("Encrypted::Mail is unable to find a public key for '" & dave & "'", messages.Single())
+                   Assert.Empty(MailsTo(dave))
+
+                   ' A malformed address is reported, and the message stays to be corrected.
+                   Dim malformed As frmMailMessage = Compose("dave at example.com", "Malformed", "text")
+                   messages = Send(malformed, Message())
+                   Assert.StartsWith("Please check the recipient addresses", messages.Single())
+                   Assert.False(malformed.IsDisposed)
+                   Assert.Equal(Cursors.Default, malformed.Cursor)
+
                    ' The same address twice, in any case, is mailed once.
                    Dim frank As String = NewAddress("frank")
                    messages = Send(Compose(frank & "; " & frank.ToUpper(), "Once", "text", "a phrase"), Message(DialogResult.Yes))
