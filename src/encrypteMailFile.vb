@@ -82,13 +82,15 @@ Class encrypteMailFile
         Dim nLen As Int64
 
         '  temporary limit to 10MB
-        writeSegment(mDataStream, Path.GetFileName(filename))
-
         fd = New FileStream(filename, FileMode.Open)
         nLen = fd.Length
         If nLen > (1024 * 1024 * 10) Then
+            fd.Close()
             Throw New ExceptionDorteFenMailFile("File is too large to attach.", filename)
         End If
+
+        ' The name is written only for a file that is attached, so each name has its data.
+        writeSegment(mDataStream, Path.GetFileName(filename))
 
         nFileLen = CInt(nLen)
         ReDim pBuf(nFileLen - 1)
@@ -234,100 +236,104 @@ Class encrypteMailFile
         End If
         mStream = New FileStream(msFilename, FileMode.Open, FileAccess.Read)
 
-        bytes3 = New Byte(10) {}
-        mStream.Read(bytes3, 0, 4)
-        If Not (bytes3(0) = CByte(AscW("E")) AndAlso bytes3(1) = CByte(AscW("M")) AndAlso bytes3(2) = CByte(AscW("1")) AndAlso bytes3(3) = 26) Then
-            Throw New ExceptionDorteFenMailFile("Not a DorteFen Mail File", filename)
-        End If
-
-
-        bytes = New Byte(3) {}
-        mStream.Read(bytes, 0, 4)
-
-        bytes2 = New Byte(3) {}
-        mStream.Read(bytes2, 0, 4)
-        Me.SenderId = BitConverter.ToInt32(bytes2, 0)
-
-        rsaSender = PublicKeyManager.GetKey(Me.SenderId)
-
-        Dim idBig As Int32
-
-        optionByte = New Byte(7) {}
-
-        optionByte(0) = 0
-        optionByte(1) = 0
-        optionByte(2) = 0
-        optionByte(3) = 0
-        optionByte(4) = 0
-        optionByte(5) = 0
-        optionByte(6) = 0
-        optionByte(7) = 0
-
-        mStream.Read(optionByte, 0, optionByte.Length)
-
-        If Not optionByte(0) = 0 Then
-            ' if the first option is 1 then perform PKI decrypt
-            Dim pBuf() As Byte
-            Dim len As Int32
-            Dim pRBuf() As Byte
-
-            pBuf = New Byte(3) {}
-
-            mStream.Read(pBuf, 0, 4)
-            len = BitConverter.ToInt32(pBuf, 0)
-
-            ReDim pRBuf(len - 1)
-            mStream.Read(pRBuf, 0, len)
-
-            pBuf = rsaPrivate.Decrypt(pRBuf, False)
-
-            passphraseRand = System.Text.ASCIIEncoding.Unicode.GetString(pBuf)
-            '  if the first option is set, extract the length then decode phrasephraseRand
-        End If
-
-
-        idBig = BitConverter.ToInt32(bytes, 0)
-
-        Dim sha As New SHA256Managed
-        mbKey = sha.ComputeHash(System.Text.ASCIIEncoding.Unicode.GetBytes(passphraseRand & passphrase))
-
-        Dim crypto As New RijndaelManaged
-
+        ' The file is closed on every path, also when a wrong phrase or a bad file throws.
         Try
-            ' Create a CryptoStream used to read decrypted bytes from the file stream.
-            mDataStream = New CryptoStream(mStream, crypto.CreateDecryptor(mbKey, bytIV), CryptoStreamMode.Read)
-        Catch eex As Exception
-            Throw New ExceptionDorteFenMailFile("Unable to create encrypted stream in CreateDataStream", msFilename)
-        End Try
-
-
-        Dim bytRandom() As Byte
-        Dim nextElement As String
-        Dim bytes4() As Byte
-        bytRandom = New Byte(5) {}
-
-        mDataStream.Read(bytRandom, 0, 6)
-        msToAddress = readStringSegment(mDataStream)
-        msFromAddresses = readStringSegment(mDataStream)
-        msCCAddresses = readStringSegment(mDataStream)
-        msBCCAddresses = readStringSegment(mDataStream)
-        msSubject = readStringSegment(mDataStream)
-        msOpenBody = readStringSegment(mDataStream)
-        msSent = readStringSegment(mDataStream)
-        msMsg = readStringSegment(mDataStream)
-        AttachmentNames = New List(Of String)
-
-        While True
-            nextElement = readStringSegment(mDataStream)
-            If nextElement = vbTab & "$$$" Then
-                Exit While
+            bytes3 = New Byte(10) {}
+            mStream.Read(bytes3, 0, 4)
+            If Not (bytes3(0) = CByte(AscW("E")) AndAlso bytes3(1) = CByte(AscW("M")) AndAlso bytes3(2) = CByte(AscW("1")) AndAlso bytes3(3) = 26) Then
+                Throw New ExceptionDorteFenMailFile("Not a DorteFen Mail File", filename)
             End If
-            AttachmentNames.Add(nextElement)
-            bytes4 = readSegment(mDataStream)
-        End While
 
-        mDataStream.Close()
-        mStream.Close()
+
+            bytes = New Byte(3) {}
+            mStream.Read(bytes, 0, 4)
+
+            bytes2 = New Byte(3) {}
+            mStream.Read(bytes2, 0, 4)
+            Me.SenderId = BitConverter.ToInt32(bytes2, 0)
+
+            rsaSender = PublicKeyManager.GetKey(Me.SenderId)
+
+            Dim idBig As Int32
+
+            optionByte = New Byte(7) {}
+
+            optionByte(0) = 0
+            optionByte(1) = 0
+            optionByte(2) = 0
+            optionByte(3) = 0
+            optionByte(4) = 0
+            optionByte(5) = 0
+            optionByte(6) = 0
+            optionByte(7) = 0
+
+            mStream.Read(optionByte, 0, optionByte.Length)
+
+            If Not optionByte(0) = 0 Then
+                ' if the first option is 1 then perform PKI decrypt
+                Dim pBuf() As Byte
+                Dim len As Int32
+                Dim pRBuf() As Byte
+
+                pBuf = New Byte(3) {}
+
+                mStream.Read(pBuf, 0, 4)
+                len = BitConverter.ToInt32(pBuf, 0)
+
+                ReDim pRBuf(len - 1)
+                mStream.Read(pRBuf, 0, len)
+
+                pBuf = rsaPrivate.Decrypt(pRBuf, False)
+
+                passphraseRand = System.Text.ASCIIEncoding.Unicode.GetString(pBuf)
+                '  if the first option is set, extract the length then decode phrasephraseRand
+            End If
+
+
+            idBig = BitConverter.ToInt32(bytes, 0)
+
+            Dim sha As New SHA256Managed
+            mbKey = sha.ComputeHash(System.Text.ASCIIEncoding.Unicode.GetBytes(passphraseRand & passphrase))
+
+            Dim crypto As New RijndaelManaged
+
+            Try
+                ' Create a CryptoStream used to read decrypted bytes from the file stream.
+                mDataStream = New CryptoStream(mStream, crypto.CreateDecryptor(mbKey, bytIV), CryptoStreamMode.Read)
+            Catch eex As Exception
+                Throw New ExceptionDorteFenMailFile("Unable to create encrypted stream in CreateDataStream", msFilename)
+            End Try
+
+
+            Dim bytRandom() As Byte
+            Dim nextElement As String
+            Dim bytes4() As Byte
+            bytRandom = New Byte(5) {}
+
+            mDataStream.Read(bytRandom, 0, 6)
+            msToAddress = readStringSegment(mDataStream)
+            msFromAddresses = readStringSegment(mDataStream)
+            msCCAddresses = readStringSegment(mDataStream)
+            msBCCAddresses = readStringSegment(mDataStream)
+            msSubject = readStringSegment(mDataStream)
+            msOpenBody = readStringSegment(mDataStream)
+            msSent = readStringSegment(mDataStream)
+            msMsg = readStringSegment(mDataStream)
+            AttachmentNames = New List(Of String)
+
+            While True
+                nextElement = readStringSegment(mDataStream)
+                If nextElement = vbTab & "$$$" Then
+                    Exit While
+                End If
+                AttachmentNames.Add(nextElement)
+                bytes4 = readSegment(mDataStream)
+            End While
+
+            mDataStream.Close()
+        Finally
+            mStream.Close()
+        End Try
 
     End Sub
 

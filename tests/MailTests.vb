@@ -109,6 +109,16 @@ Public Class MailTests
                    Dim refused As Exception = Record.Exception(Sub() frm.btnSend.PerformClick())
                    Assert.IsType(Of ExceptionDorteFenMailFile)(refused)
                    Assert.Empty(MailsTo(bob))
+
+                   ' A file closed after the refusal still opens, without the refused attachment.
+                   Dim em As String = TempFile("refused.em", "")
+                   Dim mail As New encrypteMailFile()
+                   mail.Create(em, gSenderId, "", "", bob, bob, "", "", "Big", "", "", "text", 0)
+                   Assert.Throws(Of ExceptionDorteFenMailFile)(Sub() mail.Attach(big))
+                   mail.Close()
+                   Dim opened As New encrypteMailFile()
+                   opened.Open(em, "")
+                   Assert.Empty(opened.AttachmentNames)
                End Sub)
     End Sub
 
