@@ -184,27 +184,31 @@ Class cSettings
         msFilename = Filename
 
         If System.IO.File.Exists(msFilename) Then
-            Dim rdr As New StreamReader(msFilename)
+            Using rdr As New StreamReader(msFilename)
 
-            Do Until rdr.EndOfStream
-                Dim s As String = rdr.ReadLine()
-                Dim ix As Integer
+                Do Until rdr.EndOfStream
+                    Dim s As String = rdr.ReadLine()
+                    Dim ix As Integer
 
-                If s = "*" Then
-                    ' Contacts follow; stop reading settings
-                    Exit Do
-                End If
+                    If s = "*" Then
+                        ' Contacts follow; read them as the constructor does
+                        Do Until rdr.EndOfStream
+                            Dim fields() As String = Split(rdr.ReadLine(), vbTab)
+                            AddContact(fields(0), fields(1))
+                        Loop
+                        Exit Do
+                    End If
 
-                ix = s.IndexOf("="c)
-                If ix > 0 Then
-                    Dim key As String = s.Substring(0, ix)
-                    Dim value As String = s.Substring(ix + 1)
+                    ix = s.IndexOf("="c)
+                    If ix > 0 Then
+                        Dim key As String = s.Substring(0, ix)
+                        Dim value As String = s.Substring(ix + 1)
 
-                    mDict.Add(key, value)
-                End If
-            Loop
+                        mDict.Add(key, value)
+                    End If
+                Loop
 
-            rdr.Close()
+            End Using
         End If
 
     End Sub

@@ -40,6 +40,12 @@ Public Class DialogTests
                    frm.btnTo.PerformClick()
                    d.Done()
                    Assert.Equal("Bob [bob@example.com];Carol [carol@example.com]", frm.txtTo.Text)
+
+                   ' A settings file of the old plain form keeps its contacts when it is saved encrypted.
+                   File.WriteAllText(SettingsFile(), "Password=book phrase" & vbCrLf & "*" & vbCrLf & "Old" & vbTab & "old@example.com" & vbCrLf)
+                   Dim migrated As New cSettings(SettingsFile(), "book phrase")
+                   Dim reopened As New cSettings(SettingsFile(), "book phrase")
+                   Assert.Equal("old@example.com", reopened(0).EmailAddress)
                End Sub)
     End Sub
 
