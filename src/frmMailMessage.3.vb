@@ -244,7 +244,7 @@ Partial Public Class frmMailMessage
         If sg.Length = 0 OrElse sg.ToLower = "yes" Then
             HidePassPhraseToolStripMenuItem.Checked = True
         Else
-            HidePassPhraseToolStripMenuItem.Checked = True
+            HidePassPhraseToolStripMenuItem.Checked = False
         End If
 
         sg = gSettings.setting("MinimizeToTaskTray")
@@ -706,8 +706,9 @@ Partial Public Class frmMailMessage
     End Sub
 
     Private Sub ChangeFontSize()
-        ' The font is rebuilt only when the typed size differs from the current selection size.
-        If Val(cboFontSize.Text) <> txtMessage.SelectionFont.Size Then
+        ' The font is rebuilt only when the typed size differs from the current selection size, or
+        ' when the selection spans several fonts (SelectionFont is Nothing).
+        If txtMessage.SelectionFont Is Nothing OrElse Val(cboFontSize.Text) <> txtMessage.SelectionFont.Size Then
             uiNewFont()
         End If
     End Sub
@@ -727,7 +728,7 @@ Partial Public Class frmMailMessage
     End Sub
 
     Private Sub cboFont_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboFont.Leave
-        If cboFont.Text <> txtMessage.SelectionFont.Name Then
+        If txtMessage.SelectionFont Is Nothing OrElse cboFont.Text <> txtMessage.SelectionFont.Name Then
             ChangeFontName()
         End If
     End Sub
@@ -741,7 +742,7 @@ Partial Public Class frmMailMessage
     End Sub
 
     Private Sub ChangeFontName()
-        If cboFont.Text <> txtMessage.SelectionFont.Name Then
+        If txtMessage.SelectionFont Is Nothing OrElse cboFont.Text <> txtMessage.SelectionFont.Name Then
             uiNewFont()
         End If
     End Sub
@@ -787,6 +788,7 @@ Partial Public Class frmMailMessage
                 txtMessage.SelectionColor = .Color
             End If
         End With
+        cdlg.Dispose()
     End Sub
 
     Private Sub tsLeftJustify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsLeftJustify.Click

@@ -59,7 +59,9 @@ Public Class MessageWindowTests
     Sub EditingFormatsTheTextAndNewAsksBeforeClearing()
         Ui.Run(Sub()
                    Configure("alice's phrase", NewAddress("alice"))
+                   gSettings.setting("HidePassPhrase") = "No"
                    Dim frm As frmMailMessage = Compose("bob@example.com", "Edit", "Some text")
+                   Assert.False(frm.HidePassPhraseToolStripMenuItem.Checked)
                    frm.txtMessage.SelectAll()
                    frm.tsBold.PerformClick()
                    Assert.True(frm.txtMessage.SelectionFont.Bold)
