@@ -25,7 +25,7 @@ Class emAttachment
 
     Sub New(ByVal pFilename As String, ByVal temp As Boolean)
         msFilename = pFilename
-        mbTemporary = True
+        mbTemporary = temp
     End Sub
 
     Public Overrides Function ToString() As String

@@ -32,9 +32,9 @@ Public Class frmExportPrivateKey
         End If
 
         'export all needed setting
-        expSettings = New cSettings(txtFilename.Text, txtPassPhrase.Text)
-        ' The untrimmed text is stored here and is also given to cSettings above.
-        expSettings.Setting("Password") = txtPassPhrase.Text
+        expSettings = New cSettings(txtFilename.Text, txtPassPhrase.Text.Trim)
+        ' The trimmed text, the phrase checked above, is stored here and keys the file above.
+        expSettings.Setting("Password") = txtPassPhrase.Text.Trim
         ' Only the keys listed here are copied from gSettings; a new global setting must be added
         ' to be exported.
         expSettings.Setting("SMTPServer") = gSettings.Setting("SMTPServer")

@@ -29,6 +29,7 @@ Public Class frmStartupWizard
                 Me.DialogResult = DialogResult.Cancel
             End If
         Catch msg As Exception
+        Finally
             objFormMailSystemWizard.Dispose()
         End Try
     End Sub
@@ -102,7 +103,7 @@ Public Class frmStartupWizard
                 End If
 
             Catch msg As Exception
-
+                MsgBox("Unable to import the key file: " & msg.Message, MsgBoxStyle.Exclamation)
             End Try
 
         End If

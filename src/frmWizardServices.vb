@@ -31,6 +31,7 @@ Public Class frmWizardServices
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                 End If
             Catch ex As Exception
+            Finally
                 config.Dispose()
             End Try
 
@@ -46,6 +47,7 @@ Public Class frmWizardServices
                     Exit Sub
                 Case Windows.Forms.DialogResult.OK
                     'pass processing to the next
+                    webMailWarning.Dispose()
                 Case Else
                     Application.Exit()
                     Me.Close()
@@ -85,6 +87,7 @@ Public Class frmWizardServices
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                 End If
             Catch ex As Exception
+            Finally
                 config.Dispose()
             End Try
         ElseIf rdoComcast.Checked = True Then
@@ -97,6 +100,7 @@ Public Class frmWizardServices
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                 End If
             Catch ex As Exception
+            Finally
                 config.Dispose()
             End Try
         ElseIf rdoEarthLink.Checked = True Then
@@ -109,6 +113,7 @@ Public Class frmWizardServices
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                 End If
             Catch ex As Exception
+            Finally
                 config.Dispose()
             End Try
             '---------
@@ -123,6 +128,7 @@ Public Class frmWizardServices
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                 End If
             Catch ex As Exception
+            Finally
                 config.Dispose()
             End Try
         ElseIf rdoHotmail.Checked = True Then
@@ -138,6 +144,7 @@ Public Class frmWizardServices
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                 End If
             Catch ex As Exception
+            Finally
                 config.Dispose()
             End Try
 
@@ -168,6 +175,7 @@ Public Class frmWizardServices
                     Me.DialogResult = Windows.Forms.DialogResult.Cancel
                 End If
             Catch ex As Exception
+            Finally
                 config.Dispose()
             End Try
         End If
