@@ -179,8 +179,9 @@ Partial Public Class frmMailMessage
             If lbrac > 0 Then
                 name = address.Substring(0, lbrac).Trim
                 addr = address.Substring(lbrac + 1).Replace("]", "").Trim
-                If Not htIncludedAddresses.ContainsKey(name.ToLower) Then
+                If Not htIncludedAddresses.ContainsKey(addr.ToLower) Then
                     addressCollection.Push(New System.Net.Mail.MailAddress(addr, name))
+                    htIncludedAddresses.Add(addr.ToLower, True)
                 End If
             Else
                 addr = address.Trim
@@ -264,8 +265,7 @@ Partial Public Class frmMailMessage
         Else
             Dim FileName As String
             Dim AttachmentDir As String
-            ' GetTempFileName creates a uniquely named empty file; only its folder is used here.
-            AttachmentDir = System.IO.Path.GetDirectoryName(My.Computer.FileSystem.GetTempFileName)
+            AttachmentDir = System.IO.Path.GetTempPath
             If Not AttachmentDir.EndsWith("\") Then
                 AttachmentDir &= "\"
             End If
