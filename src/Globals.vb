@@ -121,6 +121,7 @@ Module Globals
 
         If frmPre.ShowDialog() <> DialogResult.OK Then
             RemoveHandler Application.Idle, endSteps
+            frmPre.Dispose()
             Return
         Else
             frmPre.Dispose()

@@ -337,6 +337,7 @@ Public Class frmStartupWizard_email
         ' the private key that gets kept.
         Dim privateKey As String = crypt.ToXmlString(True)     ' get private key
         Dim publicKey As String = crypt.ToXmlString(False)        ' get public key
+        crypt.Clear()
         Dim nRc As Integer
         Dim thankyou As frmStartupWizardThankyou
         Dim dlgresult As DialogResult
@@ -398,7 +399,7 @@ Public Class frmStartupWizard_email
                 End If
             Catch ex As Exception
                 ' An exception from the closing step is swallowed here and the form stays open.
-                ' The dialog is disposed only on this path.
+            Finally
                 thankyou.Dispose()
             End Try
         Catch ex As Exception

@@ -49,6 +49,7 @@ Public Class frmWizardServices
                     'pass processing to the next
                     webMailWarning.Dispose()
                 Case Else
+                    webMailWarning.Dispose()
                     Application.Exit()
                     Me.Close()
                     Exit Sub
