@@ -260,8 +260,9 @@ Module Globals
         mabKey = sha.ComputeHash(Encoding.Unicode.GetBytes(password))
 
         If File.Exists(msTypeAheadFilename) Then
+            Dim fs As FileStream = Nothing
             Try
-                Dim fs As New FileStream(msTypeAheadFilename, FileMode.Open, FileAccess.Read)
+                fs = New FileStream(msTypeAheadFilename, FileMode.Open, FileAccess.Read)
                 Dim rm As New RijndaelManaged()
                 Dim rdr As StreamReader
                 Dim cs As CryptoStream
@@ -287,6 +288,8 @@ Module Globals
                 fs.Close()
 
             Catch ' Ignore any errors while reading the type ahead information
+            Finally
+                If fs IsNot Nothing Then fs.Close()
             End Try
         End If
 
@@ -319,12 +322,15 @@ Module Globals
             End Try
 
             Dim wtr As New StreamWriter(cs)
-            For Each str As String In gscEmailAddresses
-                wtr.WriteLine(str)
-            Next
-            wtr.Close()
-            cs.Close()
-            fs.Close()
+            Try
+                For Each str As String In gscEmailAddresses
+                    wtr.WriteLine(str)
+                Next
+                wtr.Close()
+                cs.Close()
+            Finally
+                fs.Close()
+            End Try
         End If
 
         ' Save the number of entries already written to the file
@@ -389,8 +395,9 @@ Module Globals
         mabKey = sha.ComputeHash(Encoding.Unicode.GetBytes(password))
 
         If File.Exists(msCacheFilename) Then
+            Dim fs As FileStream = Nothing
             Try
-                Dim fs As New FileStream(msCacheFilename, FileMode.Open, System.IO.FileAccess.Read)
+                fs = New FileStream(msCacheFilename, FileMode.Open, System.IO.FileAccess.Read)
                 Dim rm As New RijndaelManaged()
                 Dim cs As CryptoStream
 
@@ -423,6 +430,8 @@ Module Globals
                     End If
                 Next
             Catch ' Ignore any errors while reading the public key cache
+            Finally
+                If fs IsNot Nothing Then fs.Close()
             End Try
         End If
     End Sub
@@ -444,12 +453,15 @@ Module Globals
         End Try
 
         Dim wtr As New StreamWriter(cs)
-        For Each keyRecord As String In gdictPublicKeys.Values
-            wtr.Write(keyRecord & "$$$" & vbNewLine)
-        Next
-        wtr.Close()
-        cs.Close()
-        fs.Close()
+        Try
+            For Each keyRecord As String In gdictPublicKeys.Values
+                wtr.Write(keyRecord & "$$$" & vbNewLine)
+            Next
+            wtr.Close()
+            cs.Close()
+        Finally
+            fs.Close()
+        End Try
     End Sub
 
     Friend Function cachePublicKey(ByVal emailAddress As String) As Boolean

@@ -98,24 +98,27 @@ Class cSettings
 
         Dim wtr As New StreamWriter(cs)
 
-        For Each settingName As String In mDict.Keys
-            Dim settingValue As String
+        Try
+            For Each settingName As String In mDict.Keys
+                Dim settingValue As String
 
-            settingValue = mDict(settingName)
-            wtr.WriteLine(settingName & "=" & settingValue)
-        Next
+                settingValue = mDict(settingName)
+                wtr.WriteLine(settingName & "=" & settingValue)
+            Next
 
-        ' Seperator (decryption code in constructor depend on this being here)
-        wtr.WriteLine("*")
+            ' Seperator (decryption code in constructor depend on this being here)
+            wtr.WriteLine("*")
 
-        ' Save the contacts
-        For Each contact As EmailContact In mContacts.Values
-            wtr.WriteLine(contact.Name & vbTab & contact.EmailAddress)
-        Next
+            ' Save the contacts
+            For Each contact As EmailContact In mContacts.Values
+                wtr.WriteLine(contact.Name & vbTab & contact.EmailAddress)
+            Next
 
-        wtr.Close()
-        cs.Close()
-        fs.Close()
+            wtr.Close()
+            cs.Close()
+        Finally
+            fs.Close()
+        End Try
     End Sub
 
     Sub New(ByVal Filename As String, ByVal passphrase As String)
