@@ -285,7 +285,6 @@ Module Globals
 
                 rdr.Close()
                 cs.Close()
-                fs.Close()
 
             Catch ' Ignore any errors while reading the type ahead information
             Finally

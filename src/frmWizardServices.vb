@@ -38,18 +38,17 @@ Public Class frmWizardServices
 
         ElseIf rdoOtherWeb.Checked = True Then
             Dim webMailWarning As New frmWizOtherWebMailWarning
+            Dim warningResult As DialogResult = webMailWarning.ShowDialog()
+            webMailWarning.Dispose()
 
             ' Retry returns to this step, OK continues into web-mail mode, and any other result
             ' quits the application.
-            Select Case webMailWarning.ShowDialog()
+            Select Case warningResult
                 Case Windows.Forms.DialogResult.Retry
-                    webMailWarning.Dispose()
                     Exit Sub
                 Case Windows.Forms.DialogResult.OK
                     'pass processing to the next
-                    webMailWarning.Dispose()
                 Case Else
-                    webMailWarning.Dispose()
                     Application.Exit()
                     Me.Close()
                     Exit Sub
