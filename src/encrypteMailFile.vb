@@ -103,9 +103,9 @@ Class encrypteMailFile
 
     Public Sub Create(ByVal filename As String, ByVal senderId As Int32, ByVal passPhrase As String, ByVal recipKey As String, ByVal toAddress As String, ByVal fromAddresses As String, ByVal ccAddresses As String, ByVal bccAddresses As String, ByVal subject As String, ByVal instructions As String, ByVal openBody As String, ByVal msg As String, ByVal advertiserId As Int32)
 
-        Dim bytes() As Byte
-        Dim bytes2() As Byte
-        Dim bytes3() As Byte
+        Dim advertiserIdBytes() As Byte
+        Dim senderIdBytes() As Byte
+        Dim headerBytes() As Byte
         Dim passphraseRand As String = ""
         Dim optionalFlags As Byte = 0
         Dim optionByte() As Byte
@@ -136,18 +136,18 @@ Class encrypteMailFile
         msFilename = filename
 
         mStream = New FileStream(filename, FileMode.Create)
-        bytes3 = New Byte(2) {}
+        headerBytes = New Byte(2) {}
 
-        bytes3(0) = CByte(AscW("E"))
-        bytes3(1) = CByte(AscW("M"))
-        bytes3(2) = CByte(AscW("1"))
-        mStream.Write(bytes3, 0, bytes3.Length)
+        headerBytes(0) = CByte(AscW("E"))
+        headerBytes(1) = CByte(AscW("M"))
+        headerBytes(2) = CByte(AscW("1"))
+        mStream.Write(headerBytes, 0, headerBytes.Length)
         mStream.WriteByte(26)
-        bytes = BitConverter.GetBytes(advertiserId)
-        mStream.Write(bytes, 0, bytes.Length)
+        advertiserIdBytes = BitConverter.GetBytes(advertiserId)
+        mStream.Write(advertiserIdBytes, 0, advertiserIdBytes.Length)
 
-        bytes2 = BitConverter.GetBytes(senderId)
-        mStream.Write(bytes2, 0, bytes2.Length)
+        senderIdBytes = BitConverter.GetBytes(senderId)
+        mStream.Write(senderIdBytes, 0, senderIdBytes.Length)
 
         optionByte = New Byte(7) {}
         optionByte(0) = 0
@@ -191,18 +191,18 @@ Class encrypteMailFile
         End Try
 
         ' File Header
-        Dim mun As Int32
-        mun = Rand.Next(5, 20)
-        mun = 5
+        Dim randomLength As Int32
+        randomLength = Rand.Next(5, 20)
+        randomLength = 5
         Dim bytRandom() As Byte
-        ReDim bytRandom(mun)
+        ReDim bytRandom(randomLength)
         Dim idx As Int32
-        For idx = 0 To mun - 1
+        For idx = 0 To randomLength - 1
             bytRandom(idx) = CByte(idx)
         Next
-        bytRandom(mun) = 0
+        bytRandom(randomLength) = 0
 
-        mDataStream.Write(bytRandom, 0, mun + 1)
+        mDataStream.Write(bytRandom, 0, randomLength + 1)
         Dim strDate As String
         strDate = Now().ToString()
         writeSegment(mDataStream, msToAddress)
@@ -219,9 +219,9 @@ Class encrypteMailFile
 
     Public Sub Open(ByVal filename As String, ByVal passphrase As String)
         msFilename = filename
-        Dim bytes3() As Byte
-        Dim bytes() As Byte
-        Dim bytes2() As Byte
+        Dim headerBytes() As Byte
+        Dim advertiserIdBytes() As Byte
+        Dim senderIdBytes() As Byte
 
         Dim optionByte() As Byte
 
@@ -238,23 +238,23 @@ Class encrypteMailFile
 
         ' The file is closed on every path, also when a wrong phrase or a bad file throws.
         Try
-            bytes3 = New Byte(10) {}
-            mStream.Read(bytes3, 0, 4)
-            If Not (bytes3(0) = CByte(AscW("E")) AndAlso bytes3(1) = CByte(AscW("M")) AndAlso bytes3(2) = CByte(AscW("1")) AndAlso bytes3(3) = 26) Then
+            headerBytes = New Byte(10) {}
+            mStream.Read(headerBytes, 0, 4)
+            If Not (headerBytes(0) = CByte(AscW("E")) AndAlso headerBytes(1) = CByte(AscW("M")) AndAlso headerBytes(2) = CByte(AscW("1")) AndAlso headerBytes(3) = 26) Then
                 Throw New ExceptionDorteFenMailFile("Not a DorteFen Mail File", filename)
             End If
 
 
-            bytes = New Byte(3) {}
-            mStream.Read(bytes, 0, 4)
+            advertiserIdBytes = New Byte(3) {}
+            mStream.Read(advertiserIdBytes, 0, 4)
 
-            bytes2 = New Byte(3) {}
-            mStream.Read(bytes2, 0, 4)
-            Me.SenderId = BitConverter.ToInt32(bytes2, 0)
+            senderIdBytes = New Byte(3) {}
+            mStream.Read(senderIdBytes, 0, 4)
+            Me.SenderId = BitConverter.ToInt32(senderIdBytes, 0)
 
             rsaSender = PublicKeyManager.GetKey(Me.SenderId)
 
-            Dim idBig As Int32
+            Dim advertiserId As Int32
 
             optionByte = New Byte(7) {}
 
@@ -290,7 +290,7 @@ Class encrypteMailFile
             End If
 
 
-            idBig = BitConverter.ToInt32(bytes, 0)
+            advertiserId = BitConverter.ToInt32(advertiserIdBytes, 0)
 
             Dim sha As New SHA256Managed
             mbKey = sha.ComputeHash(System.Text.ASCIIEncoding.Unicode.GetBytes(passphraseRand & passphrase))
@@ -307,7 +307,7 @@ Class encrypteMailFile
 
             Dim bytRandom() As Byte
             Dim nextElement As String
-            Dim bytes4() As Byte
+            Dim attachmentData() As Byte
             bytRandom = New Byte(5) {}
 
             mDataStream.Read(bytRandom, 0, 6)
@@ -327,7 +327,7 @@ Class encrypteMailFile
                     Exit While
                 End If
                 AttachmentNames.Add(nextElement)
-                bytes4 = readSegment(mDataStream)
+                attachmentData = readSegment(mDataStream)
             End While
 
             mDataStream.Close()
@@ -340,23 +340,22 @@ Class encrypteMailFile
     Public Function ExtractAttachment(ByVal attachmentName As String, ByVal filename As String, ByVal passphrase As String) As Boolean
         mStream = New FileStream(msFilename, FileMode.Open)
 
-        Dim bytes3() As Byte
-        Dim bytes() As Byte
-        Dim bytes2() As Byte
+        Dim headerBytes() As Byte
+        Dim advertiserIdBytes() As Byte
+        Dim senderIdBytes() As Byte
 
-        bytes3 = New Byte(3) {}
-        mStream.Read(bytes3, 0, 4)
-        If Not (bytes3(0) = CByte(AscW("E")) AndAlso bytes3(1) = CByte(AscW("M")) AndAlso bytes3(2) = CByte(AscW("1")) AndAlso bytes3(3) = 26) Then
+        headerBytes = New Byte(3) {}
+        mStream.Read(headerBytes, 0, 4)
+        If Not (headerBytes(0) = CByte(AscW("E")) AndAlso headerBytes(1) = CByte(AscW("M")) AndAlso headerBytes(2) = CByte(AscW("1")) AndAlso headerBytes(3) = 26) Then
             Throw New ExceptionDorteFenMailFile("Not a DorteFen Mail File", filename)
         End If
 
 
-        bytes = New Byte(3) {}
-        mStream.Read(bytes, 0, 4)
+        advertiserIdBytes = New Byte(3) {}
+        mStream.Read(advertiserIdBytes, 0, 4)
 
-        bytes2 = New Byte(3) {}
-        mStream.Read(bytes2, 0, 4)
-        Dim iDataLength As Int32 = BitConverter.ToInt32(bytes2, 0)
+        senderIdBytes = New Byte(3) {}
+        mStream.Read(senderIdBytes, 0, 4)
 
         ' Get option bytes
 
@@ -411,7 +410,7 @@ Class encrypteMailFile
 
             Dim bytRandom() As Byte
             Dim nextElement As String
-            Dim bytes4() As Byte
+            Dim attachmentData() As Byte
             bytRandom = New Byte(5) {}
 
             mDataStream.Read(bytRandom, 0, 6)
@@ -433,13 +432,13 @@ Class encrypteMailFile
                 If nextElement.ToLower() = attachmentName.ToLower() Then
                     Dim fd As FileStream
 
-                    bytes4 = readSegment(mDataStream)
+                    attachmentData = readSegment(mDataStream)
                     fd = New FileStream(filename, FileMode.Create)
-                    fd.Write(bytes4, 0, bytes4.Length)
+                    fd.Write(attachmentData, 0, attachmentData.Length)
                     fd.Close()
                     foundAttachment = True
                 Else
-                    bytes4 = readSegment(mDataStream)
+                    attachmentData = readSegment(mDataStream)
                 End If
             End While
             Return foundAttachment
@@ -463,11 +462,11 @@ Class encrypteMailFile
 
     Public Function readSegment(ByVal fd As System.IO.Stream) As Byte()
         Try
-            Dim bytes() As Byte
-            bytes = New Byte(3) {}
-            fd.Read(bytes, 0, 4)
+            Dim lengthBytes() As Byte
+            lengthBytes = New Byte(3) {}
+            fd.Read(lengthBytes, 0, 4)
             Dim dataLen As Int32
-            dataLen = System.BitConverter.ToInt32(bytes, 0)
+            dataLen = System.BitConverter.ToInt32(lengthBytes, 0)
             Dim bytData() As Byte
 
             ReDim bytData(dataLen - 1)
@@ -488,10 +487,10 @@ Class encrypteMailFile
             Dim hashCodeCipher() As Byte
             hashCodeCipher = hashCodeCalc.ComputeHash(bytData)
 
-            bytes = New Byte(3) {}
-            fd.Read(bytes, 0, 4)
+            lengthBytes = New Byte(3) {}
+            fd.Read(lengthBytes, 0, 4)
             Dim dataSigLen As Int32
-            dataSigLen = BitConverter.ToInt32(bytes, 0)
+            dataSigLen = BitConverter.ToInt32(lengthBytes, 0)
 
             Dim signature(dataSigLen - 1) As Byte
             fd.Read(signature, 0, dataSigLen)
@@ -516,22 +515,22 @@ Class encrypteMailFile
     End Function
 
     Public Sub writeSegment(ByVal fd As System.IO.Stream, ByVal b() As Byte)
-        Dim bytes As Byte()
-        Dim bytes2 As Byte()
+        Dim lengthBytes As Byte()
+        Dim signatureLengthBytes As Byte()
         Dim hashCode() As Byte
-        Dim bytesData() As Byte
+        Dim signature() As Byte
 
         Dim hashCodeCalc As New SHA1Managed
         hashCode = hashCodeCalc.ComputeHash(b)
-        bytesData = (rsaPrivate.SignHash(hashCode, CryptoConfig.MapNameToOID("SHA1")))
+        signature = rsaPrivate.SignHash(hashCode, CryptoConfig.MapNameToOID("SHA1"))
 
-        bytes = BitConverter.GetBytes(b.Length)
-        fd.Write(bytes, 0, 4)
+        lengthBytes = BitConverter.GetBytes(b.Length)
+        fd.Write(lengthBytes, 0, 4)
         fd.Write(b, 0, b.Length)
 
-        bytes2 = BitConverter.GetBytes(bytesData.Length)
-        fd.Write(bytes2, 0, 4)
-        fd.Write(bytesData, 0, bytesData.Length)
+        signatureLengthBytes = BitConverter.GetBytes(signature.Length)
+        fd.Write(signatureLengthBytes, 0, 4)
+        fd.Write(signature, 0, signature.Length)
 
     End Sub
 
