@@ -67,7 +67,7 @@ Partial Public Class frmMailMessage
         txtPassPhrase.Text = ""
 
     End Sub
-    Private Sub btnClear_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNew.Click
+    Private Sub btnNew_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnNew.Click
 
         ' Only non-blank To, CC, Bcc or body text triggers the prompt. Subject, instructions and
         ' passphrase are cleared without asking.
@@ -197,20 +197,20 @@ Partial Public Class frmMailMessage
         cboFont.Items.Clear()
         cboFont.DropDownStyle = ComboBoxStyle.DropDown
 
-        Dim provider As FontFamily
+        Dim family As FontFamily
         Dim families() As FontFamily
 
         Dim fonts As Drawing.Text.InstalledFontCollection _
         = New Drawing.Text.InstalledFontCollection
         families = fonts.Families
 
-        For Each provider In families
-            cboFont.Items.Add(provider.Name)
+        For Each family In families
+            cboFont.Items.Add(family.Name)
             ' The font name match is exact and case-sensitive.
-            If provider.Name = "Arial" Then
+            If family.Name = "Arial" Then
                 bIsArialFound = True
             End If
-        Next provider
+        Next family
 
         If bIsArialFound Then
             cboFont.Text = "Arial"
@@ -405,9 +405,9 @@ Partial Public Class frmMailMessage
             Else
                 txt.Width = Me.Width - (nMargin * 2) - txt.Left
             End If
-            nBtnTop += h
-            nLblTop += h
-            nTxtTop += h
+            nBtnTop += nRowHeight
+            nLblTop += nRowHeight
+            nTxtTop += nRowHeight
             numRows += 1
         Else
             txt.Visible = False
@@ -420,9 +420,9 @@ Partial Public Class frmMailMessage
                                ByVal showAd As Boolean, _
                                ByVal showFrom As Boolean)
 
-        ' The three cursors move together by h, so on every row the button stays 3 px above the
-        ' text box and the label 3 px below it.
-        h = 26
+        ' The three cursors move together by nRowHeight, so on every row the button stays 3 px
+        ' above the text box and the label 3 px below it.
+        nRowHeight = 26
         nBtnTop = 54
         nLblTop = 60
         nTxtTop = 57
@@ -492,7 +492,7 @@ Partial Public Class frmMailMessage
         txtMessage.Height = Me.Height - nTxtTop - 60
     End Sub
 
-    Private Sub MinimizeToTaskTrayToolStripMenuItem_CheckStateChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MinimizeToTaskTrayToolStripMenuItem.Click
+    Private Sub MinimizeToTaskTrayToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MinimizeToTaskTrayToolStripMenuItem.Click
         If MinimizeToTaskTrayToolStripMenuItem.Checked Then
             mbMinimizeToTaskTray = True
             ' Saved at once, so the choice persists even if the form is closed without saving.
@@ -505,7 +505,7 @@ Partial Public Class frmMailMessage
 
     End Sub
 
-    Private Sub TaskTrayIconMinimized_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TrayIcon.MouseClick
+    Private Sub TrayIcon_MouseClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles TrayIcon.MouseClick
         ' Restores the window from the tray: the icon is hidden first, then the window is shown in
         ' the taskbar at normal size.
         TrayIcon.Visible = False
@@ -618,7 +618,7 @@ Partial Public Class frmMailMessage
         End If
     End Sub
 
-    Private Sub PasteAsTextToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPasteAsText.Click
+    Private Sub mnuPasteAsText_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuPasteAsText.Click
         If Me.ActiveControl Is txtMessage Then
             ' Always plain text, so pasted formatting is dropped.
             txtMessage.SelectedText = Clipboard.GetText
@@ -640,7 +640,7 @@ Partial Public Class frmMailMessage
 
     End Sub
 
-    Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSelectAll.Click
+    Private Sub mnuSelectAll_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuSelectAll.Click
         If Me.ActiveControl Is txtMessage Then
             txtMessage.SelectAll()
         ElseIf Me.ActiveControl Is txtTo Then
@@ -733,7 +733,7 @@ Partial Public Class frmMailMessage
         End If
     End Sub
 
-    Private Sub cboFont_TextUpdate(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboFont.TextChanged
+    Private Sub cboFont_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboFont.TextChanged
         If mbProcessTextChange Then
             ' The flag is cleared before applying, so one list pick changes the font once.
             mbProcessTextChange = False
@@ -835,20 +835,20 @@ Partial Public Class frmMailMessage
 
     ''' <summary>
     ''' Appends the checked contacts directly after the existing text, putting ";" only between the
-    ''' new ones. For example, "a@x;" plus b and c gives "a@x;b;c". With nothing checked, x is -1
-    ''' and nothing is added.
+    ''' new ones. For example, "a@x;" plus b and c gives "a@x;b;c". With nothing checked, lastIndex
+    ''' is -1 and nothing is added.
     ''' </summary>
     Private Sub GetContacts(ByVal txtAddresses As TextBox)
         Dim dlgContts As New dlgChooseContacts
-        Dim x As Integer
+        Dim lastIndex As Integer
         Dim s As String
         If dlgContts.ShowDialog = DialogResult.OK Then
             Dim idx As Integer
-            x = dlgContts.lstContacts.CheckedItems.Count - 1
+            lastIndex = dlgContts.lstContacts.CheckedItems.Count - 1
 
-            For idx = 0 To x
+            For idx = 0 To lastIndex
                 s = dlgContts.lstContacts.CheckedItems(idx).ToString
-                If idx < x Then
+                If idx < lastIndex Then
                     s &= ";"
                 End If
                 txtAddresses.Text &= s

@@ -1,11 +1,6 @@
 Partial Public Class frmMailMessage
     Inherits System.Windows.Forms.Form
 
-    ' The message currently being viewed
-    ' If true, we've opened an existing message, otherwise we're new or replying/forwarding
-    ' Stores current passphrase
-    ' Stores the url for the ad
-
     ' Shows the find public keys contact dialog
     Private Sub btnBcc_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBcc.Click
         GetContacts(txtBcc)
@@ -13,14 +8,14 @@ Partial Public Class frmMailMessage
 
     ' Shows the SMTP server settings dialog
     Private Sub mnuSMTPSettings_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuSMTPSettings.Click
-        Dim sss As New dlgSMTPServerSettings
-        sss.ShowDialog()
+        Dim dlg As New dlgSMTPServerSettings
+        dlg.ShowDialog()
     End Sub
 
     ' Shows the address book manager dialog
     Private Sub mnuManageAddressBook_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuManageAddressBook.Click
-        Dim cl As New dlgContactList
-        cl.ShowDialog()
+        Dim dlg As New dlgContactList
+        dlg.ShowDialog()
     End Sub
 
     ' Sends the message to all recipients after encrypting it.
@@ -42,8 +37,8 @@ Partial Public Class frmMailMessage
         If gSettings.setting("NonSendingMode") <> "y" Then
             If smtpServer.Length = 0 Then
                 If MsgBox("You must configure your SMTP Server (outgoing mail) settings before you can send email.  Do you want to do that now?", MsgBoxStyle.YesNo + MsgBoxStyle.Question) = MsgBoxResult.Yes Then
-                    Dim sss As New dlgSMTPServerSettings
-                    If sss.ShowDialog() = Windows.Forms.DialogResult.OK Then
+                    Dim dlg As New dlgSMTPServerSettings
+                    If dlg.ShowDialog() = Windows.Forms.DialogResult.OK Then
                         ' These are read again so this send uses the values the dialog just saved.
                         smtpServer = gSettings.setting("SMTPServer")
                         smtpPort = Val(gSettings.setting("SMTPPort"))
@@ -225,31 +220,31 @@ Partial Public Class frmMailMessage
     ''' Encrypts the message for one recipient. It either saves the file to the desktop for webmail
     ''' or sends it over SMTP with the file attached.
     ''' </summary>
-    Private Sub Mail2Address(ByVal EmailTo As System.Net.Mail.MailAddress, ByVal addressType As String, ByVal fromEmail As String, ByVal fromName As String, ByVal smtpServer As String, ByVal smtpPort As Integer, ByVal smtpUsername As String, ByVal smtpPassword As String, ByVal bUserSSL As Boolean)
+    Private Sub Mail2Address(ByVal EmailTo As System.Net.Mail.MailAddress, ByVal addressType As String, ByVal fromEmail As String, ByVal fromName As String, ByVal smtpServer As String, ByVal smtpPort As Integer, ByVal smtpUsername As String, ByVal smtpPassword As String, ByVal bUseSSL As Boolean)
         Dim sSubject As String = txtSubject.Text.Trim
         Dim sInstructions As String = txtInstructions.Text.Trim
         If gSettings.setting("NonSendingMode") = "y" Then
             Dim em As New encrypteMailFile
-            Dim pubKey As String = ""
-            Dim senderId As Integer = 0
-            Dim pubKeyName As String = ""
+            Dim keyRecord As String = ""
+            Dim recipientId As Integer = 0
+            Dim recipientKey As String = ""
             Dim desktopFolder As String = System.Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory)
             Dim eMessageFileName As String = getExportFilename(desktopFolder, EmailTo.Address)
             Dim passphrase As String = txtPassPhrase.Text.Trim
             Dim strTo As String = txtTo.Text
-            ' A key entry is tab-separated, and field 2 is used as the key name. A malformed entry
-            ' leaves pubKeyName empty, because the failure is swallowed.
+            ' A key record is tab-separated, and field 2 is the public key. A malformed record
+            ' leaves recipientKey empty, because the failure is swallowed.
             If gdictPublicKeys.ContainsKey(EmailTo.Address) Then
-                pubKey = gdictPublicKeys.Item(EmailTo.Address)
-                Dim arr() As String = Split(pubKey, vbTab)
+                keyRecord = gdictPublicKeys.Item(EmailTo.Address)
+                Dim arr() As String = Split(keyRecord, vbTab)
                 Try
-                    senderId = CInt(arr(0))
-                    pubKeyName = arr(2)
+                    recipientId = CInt(arr(0))
+                    recipientKey = arr(2)
                 Catch ex As Exception
 
                 End Try
             End If
-            em.Create(eMessageFileName, gSenderId, passphrase, pubKeyName, strTo, fromEmail, txtCC.Text, txtBcc.Text, sSubject, sInstructions, "", txtMessage.Rtf, 0)
+            em.Create(eMessageFileName, gSenderId, passphrase, recipientKey, strTo, fromEmail, txtCC.Text, txtBcc.Text, sSubject, sInstructions, "", txtMessage.Rtf, 0)
             For Each att As emAttachment In lstAttachments.Items
                 em.Attach(att.Filename)
             Next
@@ -304,20 +299,20 @@ Partial Public Class frmMailMessage
                     sMessage &= vbCrLf & "Instructions from the sender follow:" & vbCrLf & "     " & sInstructions
                 End If
                 Dim em As New encrypteMailFile
-                Dim pubKey As String = ""
-                Dim senderId As Integer = 0
-                Dim pubKeyName As String = ""
+                Dim keyRecord As String = ""
+                Dim recipientId As Integer = 0
+                Dim recipientKey As String = ""
                 If gdictPublicKeys.ContainsKey(EmailTo.Address) Then
-                    pubKey = gdictPublicKeys.Item(EmailTo.Address)
-                    Dim arr() As String = Split(pubKey, vbTab)
+                    keyRecord = gdictPublicKeys.Item(EmailTo.Address)
+                    Dim arr() As String = Split(keyRecord, vbTab)
                     Try
-                        senderId = CInt(arr(0))
-                        pubKeyName = arr(2)
+                        recipientId = CInt(arr(0))
+                        recipientKey = arr(2)
                     Catch ex As Exception
 
                     End Try
                 End If
-                em.Create(FileName, gSenderId, passphrase, pubKeyName, strTo, fromEmail, txtCC.Text, txtBcc.Text, sSubject, sInstructions, sMessage, txtMessage.Rtf, 0)
+                em.Create(FileName, gSenderId, passphrase, recipientKey, strTo, fromEmail, txtCC.Text, txtBcc.Text, sSubject, sInstructions, sMessage, txtMessage.Rtf, 0)
                 For Each att As emAttachment In lstAttachments.Items
                     em.Attach(att.Filename)
                 Next
@@ -328,7 +323,7 @@ Partial Public Class frmMailMessage
             End With
 
             Dim smtp As System.Net.Mail.SmtpClient
-            smtp = New System.Net.Mail.SmtpClient(smtpServer, Val(smtpPort))
+            smtp = New System.Net.Mail.SmtpClient(smtpServer, smtpPort)
             ' Credentials are set only when a user name is configured. Otherwise the client keeps
             ' its default credential settings.
             If smtpUsername.Length > 0 Then
@@ -336,7 +331,7 @@ Partial Public Class frmMailMessage
                 smtp.UseDefaultCredentials = False
                 smtp.Credentials = New System.Net.NetworkCredential(smtpUsername, smtpPassword)
             End If
-            If bUserSSL Then
+            If bUseSSL Then
                 smtp.EnableSsl = True
             End If
             Try
@@ -509,8 +504,8 @@ Partial Public Class frmMailMessage
     End Sub
 
     Private Sub AboutEncryptedMailToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutEncryptedMailToolStripMenuItem.Click
-        Dim x As New frmAbout
-        x.Show()
+        Dim frm As New frmAbout
+        frm.Show()
     End Sub
 
     Private Sub VisitTheDorteFenWebsiteToCheckForUpdatesToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles VisitTheDorteFenWebsiteToCheckForUpdatesToolStripMenuItem.Click

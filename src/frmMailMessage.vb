@@ -69,9 +69,13 @@ Partial Public Class frmMailMessage
     Private mbFirstCharInPassphrase As Boolean = True
 
     Private mbProcessTextChange As Boolean = False
+    ' The message currently being viewed
     Private currentEm As encrypteMailFile = Nothing
+    ' If true, we've opened an existing message, otherwise we're new or replying/forwarding
     Private bOpenMode As Boolean = False
+    ' Stores current passphrase
     Private msPassphrase As String = Nothing
+    ' Stores the url for the ad
     Private msAdUrl As String = "http://www.obvoro.com/"
     ' advertisement service object
     Private gAdService As com.obvoro.www.Service
@@ -81,7 +85,7 @@ Partial Public Class frmMailMessage
     Private nLblTop As Integer
     Private nTxtTop As Integer
     Private numRows As Integer
-    Private h As Integer = 26
+    Private nRowHeight As Integer = 26
     Private nMargin As Integer = 7
 
 #End Region
