@@ -408,12 +408,12 @@ Module Globals
 
                 Dim rdr As New StreamReader(cs)
 
-                Dim o As String = rdr.ReadToEnd()
+                Dim cacheText As String = rdr.ReadToEnd()
                 rdr.Close()
                 cs.Close()
                 fs.Close()
 
-                Dim keys() As String = Split(o, "$$$" & vbNewLine)
+                Dim keys() As String = Split(cacheText, "$$$" & vbNewLine)
 
                 For ndx As Integer = 0 To keys.Length - 1
                     Dim keyRecord As String = keys(ndx).Trim()

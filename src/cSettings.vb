@@ -46,7 +46,7 @@ Class cSettings
 
     Default ReadOnly Property Contacts(ByVal ix As Integer) As EmailContact
         Get
-            Return CType(mContacts(mContacts.Keys(ix)), EmailContact)
+            Return mContacts(mContacts.Keys(ix))
         End Get
     End Property
 
@@ -175,7 +175,7 @@ Class cSettings
                 If fs IsNot Nothing Then fs.Close()
                 ' Attempt setting decryption
                 Try
-                    OldNew(msFilename)
+                    ReadOldFormat(msFilename)
                     If mDict("Password") = passphrase Then UpdateSettings()
                 Catch
                 End Try
@@ -183,7 +183,7 @@ Class cSettings
         End If
     End Sub
 
-    Sub OldNew(ByVal Filename As String)
+    Sub ReadOldFormat(ByVal Filename As String)
         msFilename = Filename
 
         If System.IO.File.Exists(msFilename) Then

@@ -6,9 +6,9 @@ Public Class dlgAppPassPhrase
         Dim settingsFile As String = LocalUserAppDataPath() & "\settings.ini"
 
         Try
-            Dim p As String = txtPassPhrase.Text.Trim
+            Dim passPhrase As String = txtPassPhrase.Text.Trim
 
-            If p.Length <= 0 Then
+            If passPhrase.Length <= 0 Then
                 MsgBox("You must provide your Encrypted Mail pass phrase.", MsgBoxStyle.Exclamation)
                 txtPassPhrase.Focus()
                 Exit Sub
@@ -16,11 +16,11 @@ Public Class dlgAppPassPhrase
 
             ' Any exception while opening the settings is treated as a wrong phrase by the Catch
             ' below.
-            gSettings = New cSettings(settingsFile, p)
+            gSettings = New cSettings(settingsFile, passPhrase)
 
             ' Only a match sets OK, which closes a modal dialog; otherwise it stays open for a
             ' retry.
-            If gSettings.setting("Password") = p Then
+            If gSettings.setting("Password") = passPhrase Then
                 Me.DialogResult = DialogResult.OK
             Else
                 MsgBox("The pass phrase you entered is invalid.  Please try again.", MsgBoxStyle.Exclamation)

@@ -16,7 +16,6 @@ Public Class emAdvertisement
         Dim msTxt As String = ""
 
         Dim ThisSvc As New encryptedMail.com.obvoro.www.Service()
-        msResp = ""
         msResp = ThisSvc.getAd(senderID, myId)
 
         ms = msResp.ToUpper

@@ -20,7 +20,6 @@ Public Class frmExportPrivateKey
     End Sub
 
     Private Sub btnExport_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExport.Click
-        Dim sb As New System.Text.StringBuilder(4096)
         Dim expSettings As cSettings
 
         'should check for user-entered password

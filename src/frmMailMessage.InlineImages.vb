@@ -1,4 +1,3 @@
-Imports encryptedMail.subFunctions
 Imports System.Security.Cryptography
 Imports Microsoft.Win32
 Partial Public Class frmMailMessage

@@ -28,7 +28,7 @@ Public Class frmStartupWizard
             Else
                 Me.DialogResult = DialogResult.Cancel
             End If
-        Catch msg As Exception
+        Catch ex As Exception
         Finally
             objFormMailSystemWizard.Dispose()
         End Try
@@ -102,8 +102,8 @@ Public Class frmStartupWizard
                     MsgBox("The pass phrase is incorrect or the import file  is invalid.  Please try again.", MsgBoxStyle.Exclamation)
                 End If
 
-            Catch msg As Exception
-                MsgBox("Unable to import the key file: " & msg.Message, MsgBoxStyle.Exclamation)
+            Catch ex As Exception
+                MsgBox("Unable to import the key file: " & ex.Message, MsgBoxStyle.Exclamation)
             End Try
 
         End If

@@ -127,7 +127,7 @@ Public Class frmStartupWizard_Demogr
 
         Try
 
-            Dim ws As New com.ObvoRo.www.Service
+            Dim ws As New com.obvoro.www.Service
             ws.ExtendedDemographics(gSenderId, maritalCode, ageCode, incomeCode, profCode)
             ' This line runs only when the web service call above returns without throwing, so a
             ' failed send leaves AdvertisingFlag unchanged.
