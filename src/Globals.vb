@@ -411,7 +411,6 @@ Module Globals
                 Dim cacheText As String = rdr.ReadToEnd()
                 rdr.Close()
                 cs.Close()
-                fs.Close()
 
                 Dim keys() As String = Split(cacheText, "$$$" & vbNewLine)
 
