@@ -728,9 +728,7 @@ Partial Public Class frmMailMessage
     End Sub
 
     Private Sub cboFont_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboFont.Leave
-        If txtMessage.SelectionFont Is Nothing OrElse cboFont.Text <> txtMessage.SelectionFont.Name Then
-            ChangeFontName()
-        End If
+        ChangeFontName()
     End Sub
 
     Private Sub cboFont_TextChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboFont.TextChanged
