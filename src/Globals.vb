@@ -119,12 +119,11 @@ Module Globals
                                        End Sub
         AddHandler Application.Idle, endSteps
 
-        If frmPre.ShowDialog() <> DialogResult.OK Then
+        Dim noticeResult As DialogResult = frmPre.ShowDialog()
+        frmPre.Dispose()
+        If noticeResult <> DialogResult.OK Then
             RemoveHandler Application.Idle, endSteps
-            frmPre.Dispose()
             Return
-        Else
-            frmPre.Dispose()
         End If
 
         Dim frm As New frmStartupWizard()
